@@ -1,0 +1,168 @@
+''' <summary>
+''' Link row between a managing unit (Verwaltung_Durch) and a permission (Berechtigung). It uses the
+''' same load, save, deactivate and delete pattern as the server class.
+''' </summary>
+Public Class Verwaltung_Durch_Berechtigung : Inherits DB.clsVerwaltung_Durch_Berechtigung
+    Public daten As New DataTable
+    Public Neuer_Datensatz As Boolean = False
+    Public Mitarbeiterdaten As New DataTable
+#Region "Mutierer"
+    Private mMutierer As String
+    Public Property MutiererText() As String
+        Get
+            Return mMutierer
+        End Get
+        Set(ByVal Value As String)
+            mMutierer = Value
+        End Set
+    End Property
+#End Region
+
+    Public Sub Dispose()
+        MyBase.Dispose()
+        Try
+
+        Catch
+        End Try
+    End Sub
+
+    Public Function Get_Mutierer(nr As Integer) As String
+        Dim DB As New DB.clsMitarbeiter
+        Dim ds As New DataTable
+        DB.cpMainConnectionProvider = Globals.conn
+        DB.iMitarbeiternr = nr
+        ds = DB.SelectOne
+        If ds.Rows.Count = 0 Then
+            Get_Mutierer = "{" & nr.ToString & "}"
+        Else
+            Get_Mutierer = CType(DB.sName.ToString & " " & DB.sVorname.ToString & ", " & DB.sTgnummer.ToString, String)
+        End If
+        DB.Dispose()
+        ds.Dispose()
+    End Function
+    Public Function Get_Data(Nr As Integer)
+        cpMainConnectionProvider = Globals.conn
+        iVerwaltung_Durch_BerechtigungNr = Nr
+        Globals.conn.OpenConnection()
+        daten = SelectOne()
+        Globals.conn.CloseConnection(True)
+        Try
+
+        Catch ex As Exception
+
+        End Try
+        MutiererText = Get_Mutierer(iMutierer.Value)
+    End Function
+    Public Function Save_Data() As Integer
+        cpMainConnectionProvider = Globals.conn
+        iMutierer = Globals.Mitarbeiternr
+        daMutiert_am = Now
+        Globals.conn.OpenConnection()
+        Update()
+        Globals.conn.CloseConnection(True)
+        Neuer_Datensatz = False
+    End Function
+
+    ''' <summary>
+    ''' With a nonzero Basenr, that link is loaded first and its values are inserted again. The key
+    ''' from the key table is written into iBerechtigungNr.
+    ''' </summary>
+    Public Function Create_Copy(Optional Basenr As Integer = 0) As Integer
+        If Basenr <> 0 Then
+            Get_Data(Basenr)
+        End If
+        Dim kTable As New db.clsMyKey_Tabelle
+        kTable.cpMainConnectionProvider = Globals.conn
+        Dim keyvalue As Long
+        keyvalue = kTable.get_dbkey("Verwaltung_Durch_Berechtigung")
+        kTable.Dispose()
+        cpMainConnectionProvider = Globals.conn
+        iBerechtigungNr = keyvalue
+        daErstellt_am = Now
+        daMutiert_am = Now
+        iMutierer = Globals.Mitarbeiternr
+        Globals.conn.OpenConnection()
+        insert()
+        Globals.conn.CloseConnection(True)
+        Neuer_Datensatz = True
+        Create_Copy = keyvalue
+    End Function
+    ''' <summary>
+    ''' Soft delete: only sets bAktiv to False. An already inactive link is left unchanged.
+    ''' </summary>
+    Public Function Delete_Data(Optional Basenr As Integer = 0) As Integer
+        If Basenr <> 0 Then
+            Get_Data(Basenr)
+        End If
+        If bAktiv.Value = False Then Exit Function
+
+        cpMainConnectionProvider = Globals.conn
+        bAktiv = False
+        daMutiert_am = Now
+        iMutierer = Globals.Mitarbeiternr
+        Globals.conn.OpenConnection()
+        Update()
+        Globals.conn.CloseConnection(True)
+        Neuer_Datensatz = False
+    End Function
+    ''' <summary>
+    ''' Hard delete of the link whose key is in iVerwaltung_Durch_BerechtigungNr, as set by Get_Data
+    ''' or Set_KeyField.
+    ''' </summary>
+    Public Function Delete(Optional Basenr As Integer = 0) As Integer
+        If Basenr <> 0 Then
+            Get_Data(Basenr)
+        End If
+        cpMainConnectionProvider = Globals.conn
+        Globals.conn.OpenConnection()
+        MyBase.Delete()
+        Globals.conn.CloseConnection(True)
+        Neuer_Datensatz = False
+    End Function
+    ''' <summary>
+    ''' Inserts an active link with both ends set to 0. No key is taken from the key table; the
+    ''' returned value is whatever iVerwaltung_Durch_BerechtigungNr holds after the insert.
+    ''' </summary>
+    Public Function Add_New() As Integer
+        iBerechtigungNr = 0
+        iVerwaltung_DurchNr = 0
+        sBeschreibung = ""
+        iSequenz = 1
+        bAktiv = True
+        daErstellt_am = Now
+        daMutiert_am = Now
+        iMutierer = Globals.Mitarbeiternr
+        cpMainConnectionProvider = Globals.conn
+        Try
+            Globals.conn.OpenConnection()
+            insert()
+            Globals.conn.CloseConnection(True)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+        Neuer_Datensatz = True
+        Return iVerwaltung_Durch_BerechtigungNr.Value
+    End Function
+    ''' <summary>
+    ''' Sets the managing-unit end in memory only. Save_Data writes it.
+    ''' </summary>
+    Public Sub Set_ObjektNr1(Keyvalue As Integer)
+        iVerwaltung_DurchNr = Keyvalue
+    End Sub
+    ''' <summary>
+    ''' Sets the permission end in memory only. Save_Data writes it.
+    ''' </summary>
+    Public Sub Set_ObjektNr2(keyvalue As Integer)
+        iBerechtigungNr = keyvalue
+    End Sub
+    ''' <summary>
+    ''' Selects which link row Save_Data, Delete_Data and Delete act on when no record was loaded
+    ''' before.
+    ''' </summary>
+    Public Sub Set_KeyField(keyvalue As Integer)
+        iVerwaltung_Durch_BerechtigungNr = keyvalue
+    End Sub
+    Public Function Get_KeyValue() As Integer
+        Return iVerwaltung_Durch_BerechtigungNr.Value
+    End Function
+End Class

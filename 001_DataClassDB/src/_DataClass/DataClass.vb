@@ -301,10 +301,10 @@ Public Class DataClass
 
         Dim DBclass As New Object
 
-        ' Type must equal a class name under _DataClass.db exactly. Type.GetType without an
+        ' Type must equal a class name under _DataClass.DB exactly. Type.GetType without an
         ' assembly name only searches this assembly and mscorlib. DBclass is Object, so get_data,
         ' Get_Keyvalue and the s* members bind late at run time.
-        Me.CreateNew("_DataClass.db." & Type, DBclass)
+        Me.CreateNew("_DataClass.DB." & Type, DBclass)
 
         ' The master record is loaded once, before the loop. Every export row repeats the same
         ' Key, M_Bezeichnung and M_Beschreibung.

@@ -78,8 +78,8 @@ Public Class clsPlattform_Server
             ' The output direction means the current key field is not sent. This line replaces
             ' it with the key the procedure produced, so after a successful Insert the object
             ' points at the new record.
-            Me.m_iPlattform_ServerNr = New SqlTypes.SqlInt32(acmdMyCommand.Parameters.Item("@iPlattform_ServerNr").Value)
-            Me.m_iErrorCode = New SqlTypes.SqlInt32(acmdMyCommand.Parameters.Item("@iErrorCode").Value)
+            Me.m_iPlattform_ServerNr = CType(acmdMyCommand.Parameters.Item("@iPlattform_ServerNr").Value, SqlTypes.SqlInt32)
+            Me.m_iErrorCode = CType(acmdMyCommand.Parameters.Item("@iErrorCode").Value, SqlTypes.SqlInt32)
 
 
             ' A non-zero code is raised even though the statement ran. This class never
@@ -152,7 +152,7 @@ Public Class clsPlattform_Server
             ' reports a non-zero error code.
             m_iRowsAffected = acmdMyCommand.ExecuteNonQuery()
 
-            Me.m_iErrorCode = New SqlTypes.SqlInt32(acmdMyCommand.Parameters.Item("@iErrorCode").Value)
+            Me.m_iErrorCode = CType(acmdMyCommand.Parameters.Item("@iErrorCode").Value, SqlTypes.SqlInt32)
 
 
             If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then 'ErrorCode must be 0 for no Error.
@@ -206,7 +206,7 @@ Public Class clsPlattform_Server
             ' non-zero error code.
             m_iRowsAffected = acmdMyCommand.ExecuteNonQuery()
 
-            Me.m_iErrorCode = New SqlTypes.SqlInt32(acmdMyCommand.Parameters.Item("@iErrorCode").Value)
+            Me.m_iErrorCode = CType(acmdMyCommand.Parameters.Item("@iErrorCode").Value, SqlTypes.SqlInt32)
 
 
             If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then 'ErrorCode must be 0 for no Error.
@@ -269,7 +269,7 @@ Public Class clsPlattform_Server
             ' Fill does that, so @iErrorCode must be read after Fill and not before.
             adapMyDataAdapter.Fill(adtMyDataTable)
 
-            Me.m_iErrorCode = New SqlTypes.SqlInt32(acmdMyCommand.Parameters.Item("@iErrorCode").Value)
+            Me.m_iErrorCode = CType(acmdMyCommand.Parameters.Item("@iErrorCode").Value, SqlTypes.SqlInt32)
 
 
             If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then 'ErrorCode must be 0 for no Error.
@@ -400,7 +400,7 @@ Public Class clsPlattform_Server
 
             ' Read after Fill for the same reason as in SelectOne: the output value is only
             ' there once the result set is consumed.
-            Me.m_iErrorCode = New SqlTypes.SqlInt32(acmdMyCommand.Parameters.Item("@iErrorCode").Value)
+            Me.m_iErrorCode = CType(acmdMyCommand.Parameters.Item("@iErrorCode").Value, SqlTypes.SqlInt32)
 
 
             If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then 'ErrorCode must be 0 for no Error.

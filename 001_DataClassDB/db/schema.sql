@@ -241,11 +241,12 @@ BEGIN
     iErrorCode := 0;
 END $$;
 
+-- A new person has no name yet; Get_aktives_Personal compares Name with "", so it is never NULL.
 CREATE TABLE "Personal" (
     "PersonalNr" integer PRIMARY KEY,
     "Bezeichnung" varchar(255),
     "Beschreibung" varchar(255),
-    "Name" varchar(255),
+    "Name" varchar(255) NOT NULL DEFAULT '',
     "Tgnummer" varchar(255),
     "Sequenz" integer,
     "Aktiv" boolean,
@@ -258,14 +259,14 @@ CREATE PROCEDURE pr_Personal_Insert(iPersonalNr integer, sBezeichnung varchar, s
 LANGUAGE plpgsql AS $$
 BEGIN
     INSERT INTO "Personal" ("PersonalNr", "Bezeichnung", "Beschreibung", "Name", "Tgnummer", "Sequenz", "Aktiv", "Erstellt_am", "Mutiert_am", "Mutierer")
-    VALUES (iPersonalNr, sBezeichnung, sBeschreibung, sName, sTgnummer, iSequenz, bAktiv, daErstellt_am, daMutiert_am, iMutierer);
+    VALUES (iPersonalNr, sBezeichnung, sBeschreibung, coalesce(sName, ''), sTgnummer, iSequenz, bAktiv, daErstellt_am, daMutiert_am, iMutierer);
     iErrorCode := 0;
 END $$;
 
 CREATE PROCEDURE pr_Personal_Update(iPersonalNr integer, sBezeichnung varchar, sBeschreibung varchar, sName varchar, sTgnummer varchar, iSequenz integer, bAktiv boolean, daErstellt_am timestamp, daMutiert_am timestamp, iMutierer integer, INOUT iErrorCode integer DEFAULT NULL)
 LANGUAGE plpgsql AS $$
 BEGIN
-    UPDATE "Personal" SET "Bezeichnung" = sBezeichnung, "Beschreibung" = sBeschreibung, "Name" = sName, "Tgnummer" = sTgnummer, "Sequenz" = iSequenz, "Aktiv" = bAktiv, "Erstellt_am" = daErstellt_am, "Mutiert_am" = daMutiert_am, "Mutierer" = iMutierer
+    UPDATE "Personal" SET "Bezeichnung" = sBezeichnung, "Beschreibung" = sBeschreibung, "Name" = coalesce(sName, ''), "Tgnummer" = sTgnummer, "Sequenz" = iSequenz, "Aktiv" = bAktiv, "Erstellt_am" = daErstellt_am, "Mutiert_am" = daMutiert_am, "Mutierer" = iMutierer
     WHERE "PersonalNr" = iPersonalNr;
     iErrorCode := 0;
 END $$;
@@ -1378,4 +1379,237 @@ LANGUAGE plpgsql AS $$
 BEGIN
     OPEN result FOR SELECT * FROM "Verwaltung_mit_Berechtigung" ORDER BY "Verwaltung_mit_BerechtigungNr";
     iErrorCode := 0;
+END $$;
+
+-- Assignments of an object (Verwaltung mit, Verwaltung durch, Dateneigentuemer): Fnkt 2 stores
+-- Objektnr2 and Objektnr3 for the pair (Objekt, Objektnr), Fnkt 1 returns them as a result set of
+-- one row, or of none.
+CREATE TABLE "Zuordnung" (
+    "Art" varchar(40),
+    "Objekt" varchar(255),
+    "Objektnr" integer,
+    "Objektnr2" integer,
+    "Objektnr3" integer,
+    "Mitarbeiternr" integer,
+    PRIMARY KEY ("Art", "Objekt", "Objektnr")
+);
+
+CREATE PROCEDURE getset_zuordnung(Art varchar, Objekt varchar, Objektnr integer, Objektnr2 integer, Objektnr3 integer, Fnkt integer, Mitarbeiternr integer, INOUT result refcursor DEFAULT NULL)
+LANGUAGE plpgsql AS $$
+BEGIN
+    IF Fnkt = 2 THEN
+        INSERT INTO "Zuordnung" VALUES (Art, lower(Objekt), Objektnr, Objektnr2, Objektnr3, Mitarbeiternr)
+        ON CONFLICT ("Art", "Objekt", "Objektnr") DO UPDATE
+        SET "Objektnr2" = EXCLUDED."Objektnr2", "Objektnr3" = EXCLUDED."Objektnr3", "Mitarbeiternr" = EXCLUDED."Mitarbeiternr";
+    ELSIF Fnkt = 1 THEN
+        OPEN result FOR SELECT z."Objektnr2", z."Objektnr3" FROM "Zuordnung" z
+        WHERE z."Art" = getset_zuordnung.Art AND z."Objekt" = lower(getset_zuordnung.Objekt) AND z."Objektnr" = getset_zuordnung.Objektnr;
+    END IF;
+END $$;
+
+CREATE PROCEDURE sp_getset_verwaltung_mit(Objekt varchar, Objektnr integer, Objektnr2 integer, Objektnr3 integer, Fnkt integer, Mitarbeiternr integer, INOUT result refcursor DEFAULT NULL)
+LANGUAGE plpgsql AS $$
+BEGIN
+    CALL getset_zuordnung('Verwaltung mit', Objekt, Objektnr, Objektnr2, Objektnr3, Fnkt, Mitarbeiternr, result);
+END $$;
+
+CREATE PROCEDURE sp_getset_verwaltung_durch(Objekt varchar, Objektnr integer, Objektnr2 integer, Objektnr3 integer, Fnkt integer, Mitarbeiternr integer, INOUT result refcursor DEFAULT NULL)
+LANGUAGE plpgsql AS $$
+BEGIN
+    CALL getset_zuordnung('Verwaltung durch', Objekt, Objektnr, Objektnr2, Objektnr3, Fnkt, Mitarbeiternr, result);
+END $$;
+
+CREATE PROCEDURE sp_getset_Dateneigentuemer(Objekt varchar, Objektnr integer, Objektnr2 integer, Objektnr3 integer, Fnkt integer, Mitarbeiternr integer, INOUT result refcursor DEFAULT NULL)
+LANGUAGE plpgsql AS $$
+BEGIN
+    CALL getset_zuordnung('Dateneigentuemer', Objekt, Objektnr, Objektnr2, Objektnr3, Fnkt, Mitarbeiternr, result);
+END $$;
+
+-- The row of table Objekt whose key <Objekt>Nr is parentid.
+CREATE PROCEDURE sp_get_Parentvalues(Objekt varchar, parentid integer, INOUT result refcursor DEFAULT NULL)
+LANGUAGE plpgsql AS $$
+BEGIN
+    OPEN result FOR EXECUTE format('SELECT * FROM %I WHERE %I = $1', Objekt, Objekt || 'Nr') USING parentid;
+END $$;
+
+-- Lookups by name; resultat is the key as text, NULL when no row matches.
+CREATE PROCEDURE sp_get_personal_by_tgnummer(tgnummer varchar, INOUT resultat varchar DEFAULT NULL)
+LANGUAGE plpgsql AS $$
+BEGIN
+    SELECT p."PersonalNr"::varchar INTO resultat FROM "Personal" p WHERE p."Tgnummer" = tgnummer ORDER BY p."PersonalNr" LIMIT 1;
+END $$;
+
+CREATE PROCEDURE sp_get_funktionstelle_by_funktionstelle(funktionstelle varchar, INOUT resultat varchar DEFAULT NULL)
+LANGUAGE plpgsql AS $$
+BEGIN
+    SELECT f."FunktionstelleNr"::varchar INTO resultat FROM "Funktionstelle" f WHERE f."Funktionsstelle" = funktionstelle ORDER BY f."FunktionstelleNr" LIMIT 1;
+END $$;
+
+-- The Funktionstelle records linked to a person through an active Personal_FunktionStelle record.
+CREATE PROCEDURE sp_get_personal_funktionstelle(personalnr varchar, INOUT result refcursor DEFAULT NULL)
+LANGUAGE plpgsql AS $$
+BEGIN
+    OPEN result FOR SELECT f.* FROM "Funktionstelle" f
+    JOIN "Personal_FunktionStelle" pf ON pf."FunktionStelleNr" = f."FunktionstelleNr"
+    WHERE pf."PersonalNr" = personalnr::integer AND pf."Aktiv"
+    ORDER BY f."FunktionstelleNr";
+END $$;
+
+-- Relations: every link record, seen from either of its two objects.
+CREATE VIEW "Beziehung" AS
+SELECT 'Berechtigung'::varchar AS "Von_Typ", "BerechtigungNr" AS "Von_Nr", 'Plattform'::varchar AS "Typ", "PlattformNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Berechtigung_Plattform"
+UNION ALL SELECT 'Plattform'::varchar AS "Von_Typ", "PlattformNr" AS "Von_Nr", 'Berechtigung'::varchar AS "Typ", "BerechtigungNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Berechtigung_Plattform"
+UNION ALL SELECT 'Berechtigung'::varchar AS "Von_Typ", "BerechtigungNr" AS "Von_Nr", 'Server'::varchar AS "Typ", "ServerNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Berechtigung_Server"
+UNION ALL SELECT 'Server'::varchar AS "Von_Typ", "ServerNr" AS "Von_Nr", 'Berechtigung'::varchar AS "Typ", "BerechtigungNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Berechtigung_Server"
+UNION ALL SELECT 'Funktionstelle'::varchar AS "Von_Typ", "FunktionStelleNr" AS "Von_Nr", 'Plattform'::varchar AS "Typ", "PlattformNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "FunktionStelle_Plattform"
+UNION ALL SELECT 'Plattform'::varchar AS "Von_Typ", "PlattformNr" AS "Von_Nr", 'Funktionstelle'::varchar AS "Typ", "FunktionStelleNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "FunktionStelle_Plattform"
+UNION ALL SELECT 'Funktionstelle'::varchar AS "Von_Typ", "FunktionstelleNr" AS "Von_Nr", 'Berechtigung'::varchar AS "Typ", "BerechtigungNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Funktionstelle_Berechtigung"
+UNION ALL SELECT 'Berechtigung'::varchar AS "Von_Typ", "BerechtigungNr" AS "Von_Nr", 'Funktionstelle'::varchar AS "Typ", "FunktionstelleNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Funktionstelle_Berechtigung"
+UNION ALL SELECT 'Funktionstelle'::varchar AS "Von_Typ", "FunktionStelleNr" AS "Von_Nr", 'Server'::varchar AS "Typ", "ServerNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Funktionstelle_Server"
+UNION ALL SELECT 'Server'::varchar AS "Von_Typ", "ServerNr" AS "Von_Nr", 'Funktionstelle'::varchar AS "Typ", "FunktionStelleNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Funktionstelle_Server"
+UNION ALL SELECT 'Personal'::varchar AS "Von_Typ", "PersonalNr" AS "Von_Nr", 'Berechtigung'::varchar AS "Typ", "BerechtigungNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Personal_Berechtigung"
+UNION ALL SELECT 'Berechtigung'::varchar AS "Von_Typ", "BerechtigungNr" AS "Von_Nr", 'Personal'::varchar AS "Typ", "PersonalNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Personal_Berechtigung"
+UNION ALL SELECT 'Personal'::varchar AS "Von_Typ", "PersonalNr" AS "Von_Nr", 'Funktionstelle'::varchar AS "Typ", "FunktionStelleNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Personal_FunktionStelle"
+UNION ALL SELECT 'Funktionstelle'::varchar AS "Von_Typ", "FunktionStelleNr" AS "Von_Nr", 'Personal'::varchar AS "Typ", "PersonalNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Personal_FunktionStelle"
+UNION ALL SELECT 'Personal'::varchar AS "Von_Typ", "PersonalNr" AS "Von_Nr", 'Plattform'::varchar AS "Typ", "PlattformNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Personal_Plattform"
+UNION ALL SELECT 'Plattform'::varchar AS "Von_Typ", "PlattformNr" AS "Von_Nr", 'Personal'::varchar AS "Typ", "PersonalNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Personal_Plattform"
+UNION ALL SELECT 'Personal'::varchar AS "Von_Typ", "PersonalNr" AS "Von_Nr", 'Server'::varchar AS "Typ", "ServerNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Personal_Server"
+UNION ALL SELECT 'Server'::varchar AS "Von_Typ", "ServerNr" AS "Von_Nr", 'Personal'::varchar AS "Typ", "PersonalNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Personal_Server"
+UNION ALL SELECT 'Plattform'::varchar AS "Von_Typ", "PlattformNr" AS "Von_Nr", 'Berechtigung'::varchar AS "Typ", "BerechtigungNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Plattform_Berechtigung"
+UNION ALL SELECT 'Berechtigung'::varchar AS "Von_Typ", "BerechtigungNr" AS "Von_Nr", 'Plattform'::varchar AS "Typ", "PlattformNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Plattform_Berechtigung"
+UNION ALL SELECT 'Plattform'::varchar AS "Von_Typ", "PlattformNr" AS "Von_Nr", 'Server'::varchar AS "Typ", "ServerNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Plattform_Server"
+UNION ALL SELECT 'Server'::varchar AS "Von_Typ", "ServerNr" AS "Von_Nr", 'Plattform'::varchar AS "Typ", "PlattformNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Plattform_Server"
+UNION ALL SELECT 'VerwaltungDurch'::varchar AS "Von_Typ", "Verwaltung_DurchNr" AS "Von_Nr", 'Berechtigung'::varchar AS "Typ", "BerechtigungNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Verwaltung_Durch_Berechtigung"
+UNION ALL SELECT 'Berechtigung'::varchar AS "Von_Typ", "BerechtigungNr" AS "Von_Nr", 'VerwaltungDurch'::varchar AS "Typ", "Verwaltung_DurchNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Verwaltung_Durch_Berechtigung"
+UNION ALL SELECT 'VerwaltungDurch'::varchar AS "Von_Typ", "Verwaltung_DurchNr" AS "Von_Nr", 'Plattform'::varchar AS "Typ", "PlattformNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Verwaltung_Durch_Plattform"
+UNION ALL SELECT 'Plattform'::varchar AS "Von_Typ", "PlattformNr" AS "Von_Nr", 'VerwaltungDurch'::varchar AS "Typ", "Verwaltung_DurchNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Verwaltung_Durch_Plattform"
+UNION ALL SELECT 'VerwaltungDurch'::varchar AS "Von_Typ", "Verwaltung_DurchNr" AS "Von_Nr", 'Server'::varchar AS "Typ", "ServerNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Verwaltung_Durch_Server"
+UNION ALL SELECT 'Server'::varchar AS "Von_Typ", "ServerNr" AS "Von_Nr", 'VerwaltungDurch'::varchar AS "Typ", "Verwaltung_DurchNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Verwaltung_Durch_Server"
+UNION ALL SELECT 'VerwaltungMit'::varchar AS "Von_Typ", "Verwaltung_MitNr" AS "Von_Nr", 'Funktionstelle'::varchar AS "Typ", "FunktionStelleNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Verwaltung_Mit_FunktionStelle"
+UNION ALL SELECT 'Funktionstelle'::varchar AS "Von_Typ", "FunktionStelleNr" AS "Von_Nr", 'VerwaltungMit'::varchar AS "Typ", "Verwaltung_MitNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Verwaltung_Mit_FunktionStelle"
+UNION ALL SELECT 'VerwaltungMit'::varchar AS "Von_Typ", "Verwaltung_MitNr" AS "Von_Nr", 'Plattform'::varchar AS "Typ", "PlattformNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Verwaltung_Mit_Plattform"
+UNION ALL SELECT 'Plattform'::varchar AS "Von_Typ", "PlattformNr" AS "Von_Nr", 'VerwaltungMit'::varchar AS "Typ", "Verwaltung_MitNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Verwaltung_Mit_Plattform"
+UNION ALL SELECT 'VerwaltungMit'::varchar AS "Von_Typ", "Verwaltung_MitNr" AS "Von_Nr", 'Server'::varchar AS "Typ", "ServerNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Verwaltung_Mit_Server"
+UNION ALL SELECT 'Server'::varchar AS "Von_Typ", "ServerNr" AS "Von_Nr", 'VerwaltungMit'::varchar AS "Typ", "Verwaltung_MitNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Verwaltung_Mit_Server"
+UNION ALL SELECT 'VerwaltungMit'::varchar AS "Von_Typ", "Verwaltung_mitNr" AS "Von_Nr", 'Berechtigung'::varchar AS "Typ", "BerechtigungNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Verwaltung_mit_Berechtigung"
+UNION ALL SELECT 'Berechtigung'::varchar AS "Von_Typ", "BerechtigungNr" AS "Von_Nr", 'VerwaltungMit'::varchar AS "Typ", "Verwaltung_mitNr" AS "ID", "Sequenz", "Aktiv", "Beschreibung" AS "Zusatz" FROM "Verwaltung_mit_Berechtigung";
+
+CREATE VIEW "Stammobjekt" AS
+SELECT 'Berechtigung'::varchar AS "Typ", "BerechtigungNr" AS "ID", "Bezeichnung", "Beschreibung" FROM "Berechtigung"
+UNION ALL SELECT 'Funktionstelle'::varchar AS "Typ", "FunktionstelleNr" AS "ID", "Bezeichnung", "Beschreibung" FROM "Funktionstelle"
+UNION ALL SELECT 'Personal'::varchar AS "Typ", "PersonalNr" AS "ID", "Bezeichnung", "Beschreibung" FROM "Personal"
+UNION ALL SELECT 'Plattform'::varchar AS "Typ", "PlattformNr" AS "ID", "Bezeichnung", "Beschreibung" FROM "Plattform"
+UNION ALL SELECT 'Server'::varchar AS "Typ", "ServerNr" AS "ID", "Bezeichnung", "Beschreibung" FROM "Server"
+UNION ALL SELECT 'VerwaltungDurch'::varchar AS "Typ", "Verwaltung_durchNr" AS "ID", "Bezeichnung", "Beschreibung" FROM "Verwaltung_Durch"
+UNION ALL SELECT 'VerwaltungMit'::varchar AS "Typ", "Verwaltung_mitNr" AS "ID", "Bezeichnung", "Beschreibung" FROM "Verwaltung_Mit";
+
+CREATE FUNCTION beziehungen_von(Objekttyp varchar, Objektnr integer)
+RETURNS TABLE ("ID" integer, "Typ" varchar, "Bezeichnung" varchar, "Beschreibung" varchar, "Sequenz" integer, "Aktiv" boolean, "Zusatz" varchar)
+LANGUAGE sql AS $$
+    SELECT b."ID", b."Typ", o."Bezeichnung", o."Beschreibung", b."Sequenz", b."Aktiv", b."Zusatz"
+    FROM "Beziehung" b LEFT JOIN "Stammobjekt" o ON o."Typ" = b."Typ" AND o."ID" = b."ID"
+    WHERE b."Von_Typ" = Objekttyp AND b."Von_Nr" = Objektnr
+    ORDER BY b."Typ", b."Sequenz", b."ID";
+$$;
+
+-- One relation procedure per type, named in the type's Objekt row. typ 0 (relations) and typ 1
+-- (export) give the same rows: the export filters on Aktiv itself.
+CREATE PROCEDURE sp_get_Beziehungen_Berechtigung(KeyValue integer, typ integer, INOUT result refcursor DEFAULT NULL)
+LANGUAGE plpgsql AS $$
+BEGIN
+    OPEN result FOR SELECT * FROM beziehungen_von('Berechtigung', KeyValue);
+END $$;
+
+CREATE PROCEDURE sp_get_Beziehungen_Funktionstelle(KeyValue integer, typ integer, INOUT result refcursor DEFAULT NULL)
+LANGUAGE plpgsql AS $$
+BEGIN
+    OPEN result FOR SELECT * FROM beziehungen_von('Funktionstelle', KeyValue);
+END $$;
+
+CREATE PROCEDURE sp_get_Beziehungen_Personal(KeyValue integer, typ integer, INOUT result refcursor DEFAULT NULL)
+LANGUAGE plpgsql AS $$
+BEGIN
+    OPEN result FOR SELECT * FROM beziehungen_von('Personal', KeyValue);
+END $$;
+
+CREATE PROCEDURE sp_get_Beziehungen_Plattform(KeyValue integer, typ integer, INOUT result refcursor DEFAULT NULL)
+LANGUAGE plpgsql AS $$
+BEGIN
+    OPEN result FOR SELECT * FROM beziehungen_von('Plattform', KeyValue);
+END $$;
+
+CREATE PROCEDURE sp_get_Beziehungen_Server(KeyValue integer, typ integer, INOUT result refcursor DEFAULT NULL)
+LANGUAGE plpgsql AS $$
+BEGIN
+    OPEN result FOR SELECT * FROM beziehungen_von('Server', KeyValue);
+END $$;
+
+CREATE PROCEDURE sp_get_Beziehungen_VerwaltungDurch(KeyValue integer, typ integer, INOUT result refcursor DEFAULT NULL)
+LANGUAGE plpgsql AS $$
+BEGIN
+    OPEN result FOR SELECT * FROM beziehungen_von('VerwaltungDurch', KeyValue);
+END $$;
+
+CREATE PROCEDURE sp_get_Beziehungen_VerwaltungMit(KeyValue integer, typ integer, INOUT result refcursor DEFAULT NULL)
+LANGUAGE plpgsql AS $$
+BEGIN
+    OPEN result FOR SELECT * FROM beziehungen_von('VerwaltungMit', KeyValue);
+END $$;
+
+INSERT INTO "Objekt" ("ObjektNr", "Bezeichnung", "Beschreibung", "Aktiv", "Stored_Proc_Beziehungen") VALUES
+    (1, 'Berechtigung', 'Berechtigung', true, 'sp_get_Beziehungen_Berechtigung'),
+    (2, 'Funktionstelle', 'Organisation', true, 'sp_get_Beziehungen_Funktionstelle'),
+    (3, 'Personal', 'Personal', true, 'sp_get_Beziehungen_Personal'),
+    (4, 'Plattform', 'Plattform', true, 'sp_get_Beziehungen_Plattform'),
+    (5, 'Server', 'Server', true, 'sp_get_Beziehungen_Server'),
+    (6, 'VerwaltungDurch', 'Verwaltung durch', true, 'sp_get_Beziehungen_VerwaltungDurch'),
+    (7, 'VerwaltungMit', 'Verwaltung mit', true, 'sp_get_Beziehungen_VerwaltungMit');
+
+-- Temporary permissions, one row per KeyValue.
+CREATE TABLE "Temporaerberechtigung" (
+    "KeyValue" integer PRIMARY KEY,
+    "Beschreibung" varchar(1024),
+    "Unterlagen" varchar(1024),
+    "Bearbeiter" varchar(1024),
+    "Kontakt" varchar(1024),
+    "Termin" timestamp,
+    "Mitarbeiternr" integer,
+    "Datatype" integer,
+    "Kontaktid" integer,
+    "KontaktidSD" integer
+);
+
+CREATE PROCEDURE sp_set_Temporaerberechtigung(Beschreibung varchar, Unterlagen varchar, Bearbeiter varchar, Kontkat varchar, Termin timestamp, KeyValue integer, Mitarbeiternr integer, Datatype integer, Kontaktid integer, KontaktidSD integer)
+LANGUAGE plpgsql AS $$
+BEGIN
+    INSERT INTO "Temporaerberechtigung" VALUES (KeyValue, Beschreibung, Unterlagen, Bearbeiter, Kontkat, Termin, Mitarbeiternr, Datatype, Kontaktid, KontaktidSD)
+    ON CONFLICT ("KeyValue") DO UPDATE
+    SET "Beschreibung" = EXCLUDED."Beschreibung", "Unterlagen" = EXCLUDED."Unterlagen", "Bearbeiter" = EXCLUDED."Bearbeiter",
+        "Kontakt" = EXCLUDED."Kontakt", "Termin" = EXCLUDED."Termin", "Mitarbeiternr" = EXCLUDED."Mitarbeiternr",
+        "Datatype" = EXCLUDED."Datatype", "Kontaktid" = EXCLUDED."Kontaktid", "KontaktidSD" = EXCLUDED."KontaktidSD";
+END $$;
+
+CREATE PROCEDURE sp_get_Temporaerberechtigung(KeyValue integer, INOUT result refcursor DEFAULT NULL)
+LANGUAGE plpgsql AS $$
+BEGIN
+    OPEN result FOR SELECT * FROM "Temporaerberechtigung" t WHERE t."KeyValue" = sp_get_Temporaerberechtigung.KeyValue;
+END $$;
+
+CREATE PROCEDURE sp_get_Tempberechtigung(INOUT result refcursor DEFAULT NULL)
+LANGUAGE plpgsql AS $$
+BEGIN
+    OPEN result FOR SELECT * FROM "Temporaerberechtigung" ORDER BY "KeyValue";
+END $$;
+
+CREATE PROCEDURE sp_delete_Tempberechtigung(KeyValue integer, Mitarbeiternr integer)
+LANGUAGE plpgsql AS $$
+BEGIN
+    DELETE FROM "Temporaerberechtigung" t WHERE t."KeyValue" = sp_delete_Tempberechtigung.KeyValue;
+END $$;
+
+-- Every row of the named table, ordered by the named column.
+CREATE PROCEDURE sp_get_stammdaten(Mitarbeiternr integer, Tabelle varchar, Orderby varchar, INOUT result refcursor DEFAULT NULL)
+LANGUAGE plpgsql AS $$
+BEGIN
+    OPEN result FOR EXECUTE format('SELECT * FROM %I ORDER BY %I', Tabelle, Orderby);
 END $$;

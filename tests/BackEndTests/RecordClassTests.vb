@@ -64,15 +64,15 @@ Public Class RecordClassTests
         Dim dc As DataClass = TestDatabase.Connect()
         Dim record As Object = DataClass.CreateNew("_DataClass.DB." & name)
         Dim key As Integer = record.Add_New()
-        record.Set_ObjektNr1(11)
-        record.Set_ObjektNr2(22)
+        record.Set_ObjektNr1(-11)
+        record.Set_ObjektNr2(-22)
         record.Save_Data()
 
         Dim loaded As Object = DataClass.CreateNew("_DataClass.DB." & name)
         loaded.Get_Data(key)
         Assert.Equal(key, CInt(loaded.Get_Keyvalue()))
-        Assert.Equal(11, CInt(loaded.daten.Rows(0)(1)))
-        Assert.Equal(22, CInt(loaded.daten.Rows(0)(2)))
+        Assert.Equal(-11, CInt(loaded.daten.Rows(0)(1)))
+        Assert.Equal(-22, CInt(loaded.daten.Rows(0)(2)))
         Assert.True(CBool(loaded.daten.Rows(0)("Aktiv")))
         Assert.Equal("Muster Hans, T4711", CStr(loaded.MutiererText))
 
@@ -82,6 +82,7 @@ Public Class RecordClassTests
         Dim copied As Object = DataClass.CreateNew("_DataClass.DB." & name)
         copied.Get_Data(copy)
         Assert.Equal(1, CInt(copied.daten.Rows.Count))
+        copied.Delete()
 
         DeactivateTwiceThenDelete(dc, name, key)
     End Sub

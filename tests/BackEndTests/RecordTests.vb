@@ -11,16 +11,16 @@ Public Class RecordTests
         TestDatabase.Connect()
         Dim record As New Personal_Server
         Dim key As Integer = record.Add_New()
-        record.Set_ObjektNr1(11)
-        record.Set_ObjektNr2(22)
+        record.Set_ObjektNr1(-11)
+        record.Set_ObjektNr2(-22)
         record.sBeschreibung = "Zugang"
         record.Save_Data()
 
         Dim loaded As New Personal_Server
         loaded.Get_Data(key)
         Assert.Equal(key, loaded.Get_KeyValue())
-        Assert.Equal(11, loaded.iPersonalNr.Value)
-        Assert.Equal(22, loaded.iServerNr.Value)
+        Assert.Equal(-11, loaded.iPersonalNr.Value)
+        Assert.Equal(-22, loaded.iServerNr.Value)
         Assert.Equal("Zugang", loaded.sBeschreibung.Value)
         Assert.True(loaded.bAktiv.Value)
         Assert.Equal("Muster Hans, T4711", loaded.MutiererText)
@@ -40,12 +40,12 @@ Public Class RecordTests
         Dim link As New clsPersonal_Server
         Dim marker As String = Guid.NewGuid().ToString() & New String("x"c, 40)
         For i As Integer = 1 To 150
-            link.iPersonalNr = i
+            link.iPersonalNr = -i
             link.sBeschreibung = marker
             link.Insert()
         Next
         Dim rows = link.SelectAll().Select("Beschreibung = '" & marker & "'")
-        Assert.Equal(Enumerable.Range(1, 150), rows.Select(Function(r) CInt(r("PersonalNr"))).OrderBy(Function(n) n))
+        Assert.Equal(Enumerable.Range(1, 150), rows.Select(Function(r) -CInt(r("PersonalNr"))).OrderBy(Function(n) n))
         For Each row In rows
             link.iPersonal_ServerNr = CInt(row("Personal_ServerNr"))
             link.Delete()

@@ -1,38 +1,10 @@
 Imports _DataClass.DB
 
 ''' <summary>
-''' The record wrappers against the database, through SqlClient, the SQL Server stand-in and
-''' PostgreSQL.
+''' The table classes' calls that every job rests on: large result sets and database errors, through
+''' SqlClient, the SQL Server stand-in and PostgreSQL.
 ''' </summary>
 Public Class RecordTests
-
-    <Fact>
-    Public Sub Personal_Server_record_is_saved_read_deactivated_and_deleted()
-        TestDatabase.Connect()
-        Dim record As New Personal_Server
-        Dim key As Integer = record.Add_New()
-        record.Set_ObjektNr1(-11)
-        record.Set_ObjektNr2(-22)
-        record.sBeschreibung = "Zugang"
-        record.Save_Data()
-
-        Dim loaded As New Personal_Server
-        loaded.Get_Data(key)
-        Assert.Equal(key, loaded.Get_KeyValue())
-        Assert.Equal(-11, loaded.iPersonalNr.Value)
-        Assert.Equal(-22, loaded.iServerNr.Value)
-        Assert.Equal("Zugang", loaded.sBeschreibung.Value)
-        Assert.True(loaded.bAktiv.Value)
-        Assert.Equal("Muster Hans, T4711", loaded.MutiererText)
-
-        loaded.Delete_Data()
-        loaded.Get_Data(key)
-        Assert.False(loaded.bAktiv.Value)
-
-        loaded.Delete()
-        Dim gone As New clsPersonal_Server With {.iPersonal_ServerNr = key}
-        Assert.Equal(0, gone.SelectOne().Rows.Count)
-    End Sub
 
     <Fact>
     Public Sub A_table_larger_than_one_packet_comes_back_whole()

@@ -276,9 +276,13 @@ Public Class TdsSession
         Return p
     End Function
 
+    ''' <summary>
+    ''' Reads again the type info bytes from start up to the reader's position.
+    ''' </summary>
     Private Shared Function TypeInfoFrom(r As BinaryReader, start As Long) As Byte()
-        Dim stream As MemoryStream = r.BaseStream
-        Return stream.ToArray().Skip(CInt(start)).Take(CInt(stream.Position - start)).ToArray()
+        Dim length As Integer = CInt(r.BaseStream.Position - start)
+        r.BaseStream.Position = start
+        Return r.ReadBytes(length)
     End Function
 
     Private Shared Function ReadShortData(r As BinaryReader) As Byte()

@@ -33,8 +33,11 @@ STANDIN_POSTGRES="Host=127.0.0.1;Port=$pg_port;Username=postgres;Database=$datab
   nohup dotnet "$state/bin/SqlServerStandIn.dll" >"$state/standin.log" 2>&1 &
 echo $! >"$state/standin.pid"
 for _ in $(seq 100); do
-  (exec 3<>"/dev/tcp/${listen%:*}/${listen##*:}") 2>/dev/null && break
+  if (exec 3<>"/dev/tcp/${listen%:*}/${listen##*:}") 2>/dev/null; then
+    echo "Data Source=${listen%:*},${listen##*:};Initial Catalog=$database;User ID=sa;Password=standin;Encrypt=False"
+    exit 0
+  fi
   sleep 0.2
 done
-(exec 3<>"/dev/tcp/${listen%:*}/${listen##*:}") 2>/dev/null || { cat "$state/standin.log"; exit 1; }
-echo "Data Source=${listen%:*},${listen##*:};Initial Catalog=$database;User ID=sa;Password=standin;Encrypt=False"
+cat "$state/standin.log"
+exit 1

@@ -12,8 +12,6 @@ Public Class clsConnectionProvider
 	Implements IDisposable
 
 	Private m_scoDBConnection As New SqlConnection
-	Private m_bIsTransactionPending As Boolean
-	Private m_stCurrentTransaction As SqlTransaction
 
 	Public Property sConnectionString() As String
 		Get
@@ -30,15 +28,18 @@ Public Class clsConnectionProvider
 		End Get
 	End Property
 
+	''' <summary>
+	''' No caller begins a transaction, so none is ever pending.
+	''' </summary>
 	Public ReadOnly Property bIsTransactionPending() As Boolean
 		Get
-			Return m_bIsTransactionPending
+			Return False
 		End Get
 	End Property
 
 	Public ReadOnly Property stCurrentTransaction() As SqlTransaction
 		Get
-			Return m_stCurrentTransaction
+			Return Nothing
 		End Get
 	End Property
 

@@ -249,4 +249,9 @@ Public Class DatabaseJobTests
         Assert.Equal({"aa" & marker, "mm" & marker, "zz" & marker}, names)
     End Sub
 
+    <Fact>
+    Public Sub Get_Stammdaten_of_a_table_that_does_not_exist_returns_Nothing()
+        Assert.Null(TestDatabase.Connect().Get_Stammdaten("Drucker", "Name"))
+    End Sub
+
 End Class

@@ -64,8 +64,11 @@ Public Class Berechtigung
         cpMainConnectionProvider = conn
         Me.iBerechtigungNr = CInt(Nr)
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Try
         Catch ex As Exception
@@ -87,8 +90,11 @@ Public Class Berechtigung
         Me.iMutierer = CInt(Mitarbeiternr)
         Me.daMutiert_am = CDate(Now)
         conn.OpenConnection()
-        Me.Update()
-        conn.CloseConnection(True)
+        Try
+            Me.Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
@@ -121,8 +127,11 @@ Public Class Berechtigung
         Me.daMutiert_am = CDate(Now)
         Me.iMutierer = CInt(Mitarbeiternr)
         conn.OpenConnection()
-        Me.Insert()
-        conn.CloseConnection(True)
+        Try
+            Me.Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = True
 
         Return CInt(nr)
@@ -146,8 +155,11 @@ Public Class Berechtigung
         daMutiert_am = CDate(Now)
         iMutierer = CInt(Mitarbeiternr)
         conn.OpenConnection()
-        Me.Update()
-        conn.CloseConnection(True)
+        Try
+            Me.Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
@@ -162,8 +174,11 @@ Public Class Berechtigung
         End If
         cpMainConnectionProvider = conn
         conn.OpenConnection()
-        MyBase.Delete()
-        conn.CloseConnection(True)
+        Try
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
         Return 0
     End Function
@@ -191,8 +206,11 @@ Public Class Berechtigung
         cpMainConnectionProvider = conn
         iParentID = 0
         conn.OpenConnection()
-        Me.Insert()
-        conn.CloseConnection(True)
+        Try
+            Me.Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = True
         Add_New = CInt(nr)
         Exit Function

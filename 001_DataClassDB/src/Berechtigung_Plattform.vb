@@ -49,8 +49,11 @@ Public Class Berechtigung_Plattform : Inherits _DataClass.DB.clsBerechtigung_Pla
       cpMainConnectionProvider = conn
       iBerechtigung_PlattformNr = Nr
       conn.OpenConnection()
-      daten = SelectOne()
-      conn.CloseConnection(True)
+      Try
+         daten = SelectOne()
+      Finally
+         conn.CloseConnection(True)
+      End Try
       Try
       Catch ex As Exception
       End Try
@@ -64,8 +67,11 @@ Public Class Berechtigung_Plattform : Inherits _DataClass.DB.clsBerechtigung_Pla
       iMutierer = Mitarbeiternr
       daMutiert_am = Now
       conn.OpenConnection()
-      Update()
-      conn.CloseConnection(True)
+      Try
+         Update()
+      Finally
+         conn.CloseConnection(True)
+      End Try
       Neuer_Datensatz = False
    End Function
 
@@ -80,17 +86,19 @@ Public Class Berechtigung_Plattform : Inherits _DataClass.DB.clsBerechtigung_Pla
       lToken = iToken.get_dbkey("Berechtigung_Plattform")
       iToken.Dispose()
       cpMainConnectionProvider = conn
-      iBerechtigungNr = CInt(lToken)
+      iBerechtigung_PlattformNr = CInt(lToken)
       daErstellt_am = Now
       daMutiert_am = Now
       iMutierer = Mitarbeiternr
       conn.OpenConnection()
-      Insert()
-      conn.CloseConnection(True)
+      Try
+         Insert()
+      Finally
+         conn.CloseConnection(True)
+      End Try
       Neuer_Datensatz = True
-      ' The key from get_dbkey is narrowed with CInt, which throws OverflowException above
-      ' Integer.MaxValue.
-      Return CInt(lToken)
+      ' Insert has put the key that the procedure gave the copy into the key field.
+      Return iBerechtigung_PlattformNr.Value
    End Function
 
    Public Function Delete_Data(Optional ByVal Basenr As Integer = 0) As Integer
@@ -105,8 +113,11 @@ Public Class Berechtigung_Plattform : Inherits _DataClass.DB.clsBerechtigung_Pla
       daMutiert_am = Now
       iMutierer = Mitarbeiternr
       conn.OpenConnection()
-      Update()
-      conn.CloseConnection(True)
+      Try
+         Update()
+      Finally
+         conn.CloseConnection(True)
+      End Try
       Neuer_Datensatz = False
    End Function
    ''' <summary>
@@ -118,8 +129,11 @@ Public Class Berechtigung_Plattform : Inherits _DataClass.DB.clsBerechtigung_Pla
       End If
       cpMainConnectionProvider = conn
       conn.OpenConnection()
-      MyBase.Delete()
-      conn.CloseConnection(True)
+      Try
+         MyBase.Delete()
+      Finally
+         conn.CloseConnection(True)
+      End Try
       Neuer_Datensatz = False
    End Function
    Public Function Add_New() As Integer
@@ -135,11 +149,13 @@ Public Class Berechtigung_Plattform : Inherits _DataClass.DB.clsBerechtigung_Pla
       Try
          conn.OpenConnection()
          Insert()
-         conn.CloseConnection(True)
       Catch fe As Exception
          MsgBox(fe.Message)
+         Return 0
+      Finally
+         conn.CloseConnection(True)
       End Try
-      ' This is set even when Insert failed and only a message box was shown.
+      ' Reached only when Insert succeeded; a failed one showed its message and returned 0.
       Neuer_Datensatz = True
       Return iBerechtigung_PlattformNr.Value
    End Function

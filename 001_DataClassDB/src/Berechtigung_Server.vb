@@ -66,8 +66,11 @@ Public Class Berechtigung_Server
         Me.iBerechtigung_ServerNr = Nr
 
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Try
 
@@ -86,8 +89,11 @@ Public Class Berechtigung_Server
         Me.daMutiert_am = Now
 
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Me.Neuer_Datensatz = False
     End Function
 
@@ -110,17 +116,20 @@ Public Class Berechtigung_Server
 
         cpMainConnectionProvider = conn
 
-        Me.iBerechtigungNr = key
+        Me.iBerechtigung_ServerNr = key
         Me.daErstellt_am = Now
         Me.daMutiert_am = Now
         Me.iMutierer = Mitarbeiternr
 
         conn.OpenConnection()
-        Me.Insert()
-        conn.CloseConnection(True)
+        Try
+            Me.Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Me.Neuer_Datensatz = True
-        Return key
+        Return Me.iBerechtigung_ServerNr.Value
     End Function
     ''' <summary>
     ''' Soft delete: the row stays and only bAktiv is cleared. A row that is already inactive is
@@ -137,8 +146,11 @@ Public Class Berechtigung_Server
         Me.iMutierer = Mitarbeiternr
 
         conn.OpenConnection()
-        update()
-        conn.CloseConnection(True)
+        Try
+            update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Me.Neuer_Datensatz = False
     End Function
     ''' <summary>
@@ -150,13 +162,16 @@ Public Class Berechtigung_Server
         cpMainConnectionProvider = conn
 
         conn.OpenConnection()
-        MyBase.Delete()
-        conn.CloseConnection(True)
+        Try
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Me.Neuer_Datensatz = False
     End Function
     ''' <summary>
     ''' The caller fills the two linked numbers after this; the new row starts active with sequence
-    ''' 1. Insert errors are shown in a message box and not rethrown.
+    ''' 1. Insert errors are shown in a message box and not rethrown; Add_New then returns 0.
     ''' </summary>
     Public Overloads Function Add_New() As Integer
         'Hier Defaultwerte setzen
@@ -179,9 +194,11 @@ Public Class Berechtigung_Server
         Try
             conn.OpenConnection()
             MyBase.Insert()
-            conn.CloseConnection(True)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return 0
+        Finally
+            conn.CloseConnection(True)
         End Try
         Me.Neuer_Datensatz = True
         Return Me.iBerechtigung_ServerNr.Value

@@ -66,8 +66,11 @@ Public Class Verwaltung_Durch_Plattform
 
         iVerwaltung_Durch_PlattformNr = Nr
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Try
 
@@ -90,8 +93,11 @@ Public Class Verwaltung_Durch_Plattform
         daMutiert_am = Now()
 
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
@@ -109,7 +115,7 @@ Public Class Verwaltung_Durch_Plattform
         newKey = Mykey.get_dbkey("Verwaltung_Durch_Plattform")
         Mykey.Dispose()
         cpMainConnectionProvider = Conn
-        iPlattformNr = CInt(newKey)
+        iVerwaltung_Durch_PlattformNr = CInt(newKey)
         ' A copy counts as a new record, so both the creation time and the change time are
         ' reset.
         daErstellt_am = Now()
@@ -117,10 +123,13 @@ Public Class Verwaltung_Durch_Plattform
         iMutierer = Mitarbeiternr
 
         conn.OpenConnection()
-        Insert()
-        conn.CloseConnection(True)
+        Try
+            Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = True
-        Return newKey
+        Return iVerwaltung_Durch_PlattformNr.Value
     End Function
 
     ''' <summary>
@@ -136,8 +145,11 @@ Public Class Verwaltung_Durch_Plattform
         iMutierer = Mitarbeiternr
 
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
     ''' <summary>
@@ -149,11 +161,12 @@ Public Class Verwaltung_Durch_Plattform
         cpMainConnectionProvider = Conn
 
         conn.OpenConnection()
-        ' Delete
-        MyBase.Delete()
-
-
-        conn.CloseConnection(True)
+        Try
+            ' Delete
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
@@ -174,15 +187,16 @@ Public Class Verwaltung_Durch_Plattform
         iMutierer = Mitarbeiternr
 
         cpMainConnectionProvider = Conn
-        ' An insert error is shown in a message box and not rethrown. Neuer_Datensatz is still
-        ' set below.
+        ' An insert error is shown in a message box and not rethrown; Add_New then returns 0 and
+        ' leaves Neuer_Datensatz as it was.
         Try
             conn.OpenConnection()
             Insert()
-            conn.CloseConnection(True)
         Catch Ex As Exception
             MsgBox(Ex.Message)
-
+            Return 0
+        Finally
+            conn.CloseConnection(True)
         End Try
 
         Neuer_Datensatz = True
@@ -269,8 +283,11 @@ Public Class Verwaltung_Durch_Server
 
         iVerwaltung_Durch_ServerNr = Nr
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Try
 
@@ -287,8 +304,11 @@ Public Class Verwaltung_Durch_Server
         daMutiert_am = Now()
 
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
@@ -301,16 +321,19 @@ Public Class Verwaltung_Durch_Server
         newKey = Mykey.get_dbkey("Verwaltung_Durch_Server")
         Mykey.Dispose()
         cpMainConnectionProvider = Conn
-        iServerNr = CInt(newKey)
+        iVerwaltung_Durch_ServerNr = CInt(newKey)
         daErstellt_am = Now()
         daMutiert_am = Now()
         iMutierer = Mitarbeiternr
 
         conn.OpenConnection()
-        Insert()
-        conn.CloseConnection(True)
+        Try
+            Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = True
-        Return newKey
+        Return iVerwaltung_Durch_ServerNr.Value
     End Function
 
     ''' <summary>
@@ -326,8 +349,11 @@ Public Class Verwaltung_Durch_Server
         iMutierer = Mitarbeiternr
 
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
     Public Function Delete(Optional ByVal Basenr As Integer = 0) As Integer
@@ -335,11 +361,12 @@ Public Class Verwaltung_Durch_Server
         cpMainConnectionProvider = Conn
 
         conn.OpenConnection()
-        ' Delete
-        MyBase.Delete()
-
-
-        conn.CloseConnection(True)
+        Try
+            ' Delete
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
@@ -362,10 +389,11 @@ Public Class Verwaltung_Durch_Server
         Try
             conn.OpenConnection()
             Insert()
-            conn.CloseConnection(True)
         Catch Ex As Exception
             MsgBox(Ex.Message)
-
+            Return 0
+        Finally
+            conn.CloseConnection(True)
         End Try
 
         Neuer_Datensatz = True
@@ -440,8 +468,11 @@ Public Class Verwaltung_Mit_Berechtigung
 
         iVerwaltung_mit_BerechtigungNr = Nr
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Try
 
@@ -458,8 +489,11 @@ Public Class Verwaltung_Mit_Berechtigung
         daMutiert_am = Now()
 
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
@@ -472,16 +506,19 @@ Public Class Verwaltung_Mit_Berechtigung
         newKey = Mykey.get_dbkey("Verwaltung_Mit_Berechtigung")
         Mykey.Dispose()
         cpMainConnectionProvider = Conn
-        iBerechtigungNr = CInt(newKey)
+        iVerwaltung_mit_BerechtigungNr = CInt(newKey)
         daErstellt_am = Now()
         daMutiert_am = Now()
         iMutierer = Mitarbeiternr
 
         conn.OpenConnection()
-        Insert()
-        conn.CloseConnection(True)
+        Try
+            Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = True
-        Return newKey
+        Return iVerwaltung_mit_BerechtigungNr.Value
     End Function
 
     ''' <summary>
@@ -497,8 +534,11 @@ Public Class Verwaltung_Mit_Berechtigung
         iMutierer = Mitarbeiternr
 
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
     Public Function Delete(Optional ByVal Basenr As Integer = 0) As Integer
@@ -506,11 +546,12 @@ Public Class Verwaltung_Mit_Berechtigung
         cpMainConnectionProvider = Conn
 
         conn.OpenConnection()
-        ' Delete
-        MyBase.Delete()
-
-
-        conn.CloseConnection(True)
+        Try
+            ' Delete
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
@@ -533,10 +574,11 @@ Public Class Verwaltung_Mit_Berechtigung
         Try
             conn.OpenConnection()
             Insert()
-            conn.CloseConnection(True)
         Catch Ex As Exception
             MsgBox(Ex.Message)
-
+            Return 0
+        Finally
+            conn.CloseConnection(True)
         End Try
 
         Neuer_Datensatz = True
@@ -611,8 +653,11 @@ Public Class Verwaltung_Mit_FunktionStelle
 
         iVerwaltung_Mit_FunktionStelleNr = Nr
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Try
 
@@ -629,8 +674,11 @@ Public Class Verwaltung_Mit_FunktionStelle
         daMutiert_am = Now()
 
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
@@ -643,16 +691,19 @@ Public Class Verwaltung_Mit_FunktionStelle
         newKey = Mykey.get_dbkey("Verwaltung_Mit_FunktionStelle")
         Mykey.Dispose()
         cpMainConnectionProvider = Conn
-        iFunktionStelleNr = CInt(newKey)
+        iVerwaltung_Mit_FunktionStelleNr = CInt(newKey)
         daErstellt_am = Now()
         daMutiert_am = Now()
         iMutierer = Mitarbeiternr
 
         conn.OpenConnection()
-        Insert()
-        conn.CloseConnection(True)
+        Try
+            Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = True
-        Return newKey
+        Return iVerwaltung_Mit_FunktionStelleNr.Value
     End Function
 
     ''' <summary>
@@ -668,8 +719,11 @@ Public Class Verwaltung_Mit_FunktionStelle
         iMutierer = Mitarbeiternr
 
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
     Public Function Delete(Optional ByVal Basenr As Integer = 0) As Integer
@@ -677,11 +731,12 @@ Public Class Verwaltung_Mit_FunktionStelle
         cpMainConnectionProvider = Conn
 
         conn.OpenConnection()
-        ' Delete
-        MyBase.Delete()
-
-
-        conn.CloseConnection(True)
+        Try
+            ' Delete
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
@@ -704,10 +759,11 @@ Public Class Verwaltung_Mit_FunktionStelle
         Try
             conn.OpenConnection()
             Insert()
-            conn.CloseConnection(True)
         Catch Ex As Exception
             MsgBox(Ex.Message)
-
+            Return 0
+        Finally
+            conn.CloseConnection(True)
         End Try
 
         Neuer_Datensatz = True

@@ -59,8 +59,11 @@ Public Class Funktionstelle
         cpMainConnectionProvider = conn
         Me.iFunktionstelleNr = CInt(Nr)
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Try
         Catch ex As Exception
@@ -76,8 +79,11 @@ Public Class Funktionstelle
         Me.iMutierer = CInt(Mitarbeiternr)
         Me.daMutiert_am = CDate(Now)
         conn.OpenConnection()
-        Me.Update()
-        conn.CloseConnection(True)
+        Try
+            Me.Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
@@ -104,8 +110,11 @@ Public Class Funktionstelle
         Me.daMutiert_am = CDate(Now)
         Me.iMutierer = CInt(Mitarbeiternr)
         conn.OpenConnection()
-        Me.Insert()
-        conn.CloseConnection(True)
+        Try
+            Me.Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = True
 
         Return CInt(nr)
@@ -125,8 +134,11 @@ Public Class Funktionstelle
         daMutiert_am = CDate(Now)
         iMutierer = CInt(Mitarbeiternr)
         conn.OpenConnection()
-        Me.Update()
-        conn.CloseConnection(True)
+        Try
+            Me.Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
@@ -137,9 +149,12 @@ Public Class Funktionstelle
         End If
         cpMainConnectionProvider = conn
         conn.OpenConnection()
-        ' MyBase avoids recursion into this Delete, which a plain Delete() call would bind to.
-        MyBase.Delete()
-        conn.CloseConnection(True)
+        Try
+            ' MyBase avoids recursion into this Delete, which a plain Delete() call would bind to.
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
         Return 0
     End Function
@@ -163,8 +178,11 @@ Public Class Funktionstelle
         Me.iMutierer = CInt(Mitarbeiternr)
         cpMainConnectionProvider = conn
         conn.OpenConnection()
-        Me.Insert()
-        conn.CloseConnection(True)
+        Try
+            Me.Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = True
         Add_New = CInt(nr)
         Exit Function

@@ -56,8 +56,11 @@ Public Class Personal_Plattform
         ' The key has to be set before SelectOne, which reads the record by it.
         iPersonal_PlattformNr = Nr
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Try
         Catch ex As Exception
         End Try
@@ -77,8 +80,11 @@ Public Class Personal_Plattform
         daMutiert_am = Now
 
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
 
@@ -101,19 +107,21 @@ Public Class Personal_Plattform
         DkeyTab.Dispose()
 
         cpMainConnectionProvider = conn
-        iPlattformNr = dkey
+        iPersonal_PlattformNr = dkey
         daErstellt_am = Now
         daMutiert_am = Now
         iMutierer = Mitarbeiternr
         conn.OpenConnection()
-        Insert()
-        conn.CloseConnection(True)
+        Try
+            Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = True
 
-        ' dkey is a Long but the function returns Integer. A key above 2147483647 raises an
-        ' OverflowException here, after the insert has already run.
-        Return dkey
+        ' Insert has put the key that the procedure gave the copy into the key field.
+        Return iPersonal_PlattformNr.Value
     End Function
     ''' <summary>
     ''' Soft delete: the row stays in the table with bAktiv set to False and a new change stamp.
@@ -133,8 +141,11 @@ Public Class Personal_Plattform
         daMutiert_am = Now
         iMutierer = Mitarbeiternr
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
     End Function
@@ -150,8 +161,11 @@ Public Class Personal_Plattform
 
         cpMainConnectionProvider = conn
         conn.OpenConnection()
-        MyBase.Delete()
-        conn.CloseConnection(True)
+        Try
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
     End Function
@@ -168,14 +182,16 @@ Public Class Personal_Plattform
         iMutierer = Mitarbeiternr
 
         cpMainConnectionProvider = conn
-        ' Insert errors are only shown in a message box and are not rethrown. Neuer_Datensatz
-        ' below is set to True either way.
+        ' Insert errors are only shown in a message box and are not rethrown; Add_New then returns
+        ' 0 and leaves Neuer_Datensatz as it was.
         Try
             conn.OpenConnection()
             Insert()
-            conn.CloseConnection(True)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return 0
+        Finally
+            conn.CloseConnection(True)
         End Try
 
         Neuer_Datensatz = True
@@ -247,8 +263,11 @@ Public Class Personal_Server
         cpMainConnectionProvider = conn
         iPersonal_ServerNr = Nr
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Try
         Catch ex As Exception
         End Try
@@ -261,8 +280,11 @@ Public Class Personal_Server
         daMutiert_am = Now
 
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
 
@@ -280,19 +302,21 @@ Public Class Personal_Server
         DkeyTab.Dispose()
 
         cpMainConnectionProvider = conn
-        iServerNr = dkey
+        iPersonal_ServerNr = dkey
         daErstellt_am = Now
         daMutiert_am = Now
         iMutierer = Mitarbeiternr
         conn.OpenConnection()
-        Insert()
-        conn.CloseConnection(True)
+        Try
+            Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = True
 
-        ' dkey is a Long but the function returns Integer. A key above 2147483647 raises an
-        ' OverflowException here, after the insert has already run.
-        Return dkey
+        ' Insert has put the key that the procedure gave the copy into the key field.
+        Return iPersonal_ServerNr.Value
     End Function
     Public Function Delete_Data(Optional Basenr As Integer = 0) As Integer
 
@@ -308,8 +332,11 @@ Public Class Personal_Server
         daMutiert_am = Now
         iMutierer = Mitarbeiternr
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
     End Function
@@ -321,8 +348,11 @@ Public Class Personal_Server
 
         cpMainConnectionProvider = conn
         conn.OpenConnection()
-        MyBase.Delete()
-        conn.CloseConnection(True)
+        Try
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
     End Function
@@ -337,14 +367,16 @@ Public Class Personal_Server
         iMutierer = Mitarbeiternr
 
         cpMainConnectionProvider = conn
-        ' Insert errors are only shown in a message box and are not rethrown. Neuer_Datensatz
-        ' below is set to True either way.
+        ' Insert errors are only shown in a message box and are not rethrown; Add_New then returns
+        ' 0 and leaves Neuer_Datensatz as it was.
         Try
             conn.OpenConnection()
             Insert()
-            conn.CloseConnection(True)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return 0
+        Finally
+            conn.CloseConnection(True)
         End Try
 
         Neuer_Datensatz = True
@@ -416,8 +448,11 @@ Public Class Plattform_Berechtigung
         cpMainConnectionProvider = conn
         iPlattform_BerechtigungNr = Nr
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Try
         Catch ex As Exception
         End Try
@@ -430,8 +465,11 @@ Public Class Plattform_Berechtigung
         daMutiert_am = Now
 
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
 
@@ -449,19 +487,21 @@ Public Class Plattform_Berechtigung
         DkeyTab.Dispose()
 
         cpMainConnectionProvider = conn
-        iBerechtigungNr = dkey
+        iPlattform_BerechtigungNr = dkey
         daErstellt_am = Now
         daMutiert_am = Now
         iMutierer = Mitarbeiternr
         conn.OpenConnection()
-        Insert()
-        conn.CloseConnection(True)
+        Try
+            Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = True
 
-        ' dkey is a Long but the function returns Integer. A key above 2147483647 raises an
-        ' OverflowException here, after the insert has already run.
-        Return dkey
+        ' Insert has put the key that the procedure gave the copy into the key field.
+        Return iPlattform_BerechtigungNr.Value
     End Function
     Public Function Delete_Data(Optional Basenr As Integer = 0) As Integer
 
@@ -477,8 +517,11 @@ Public Class Plattform_Berechtigung
         daMutiert_am = Now
         iMutierer = Mitarbeiternr
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
     End Function
@@ -490,8 +533,11 @@ Public Class Plattform_Berechtigung
 
         cpMainConnectionProvider = conn
         conn.OpenConnection()
-        MyBase.Delete()
-        conn.CloseConnection(True)
+        Try
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
     End Function
@@ -506,14 +552,16 @@ Public Class Plattform_Berechtigung
         iMutierer = Mitarbeiternr
 
         cpMainConnectionProvider = conn
-        ' Insert errors are only shown in a message box and are not rethrown. Neuer_Datensatz
-        ' below is set to True either way.
+        ' Insert errors are only shown in a message box and are not rethrown; Add_New then returns
+        ' 0 and leaves Neuer_Datensatz as it was.
         Try
             conn.OpenConnection()
             Insert()
-            conn.CloseConnection(True)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return 0
+        Finally
+            conn.CloseConnection(True)
         End Try
 
         Neuer_Datensatz = True
@@ -585,8 +633,11 @@ Public Class Plattform_Server
         cpMainConnectionProvider = conn
         iPlattform_ServerNr = Nr
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Try
         Catch ex As Exception
         End Try
@@ -599,8 +650,11 @@ Public Class Plattform_Server
         daMutiert_am = Now
 
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
 
@@ -618,19 +672,21 @@ Public Class Plattform_Server
         DkeyTab.Dispose()
 
         cpMainConnectionProvider = conn
-        iServerNr = dkey
+        iPlattform_ServerNr = dkey
         daErstellt_am = Now
         daMutiert_am = Now
         iMutierer = Mitarbeiternr
         conn.OpenConnection()
-        Insert()
-        conn.CloseConnection(True)
+        Try
+            Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = True
 
-        ' dkey is a Long but the function returns Integer. A key above 2147483647 raises an
-        ' OverflowException here, after the insert has already run.
-        Return dkey
+        ' Insert has put the key that the procedure gave the copy into the key field.
+        Return iPlattform_ServerNr.Value
     End Function
     Public Function Delete_Data(Optional Basenr As Integer = 0) As Integer
 
@@ -646,8 +702,11 @@ Public Class Plattform_Server
         daMutiert_am = Now
         iMutierer = Mitarbeiternr
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
     End Function
@@ -659,8 +718,11 @@ Public Class Plattform_Server
 
         cpMainConnectionProvider = conn
         conn.OpenConnection()
-        MyBase.Delete()
-        conn.CloseConnection(True)
+        Try
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
     End Function
@@ -675,14 +737,16 @@ Public Class Plattform_Server
         iMutierer = Mitarbeiternr
 
         cpMainConnectionProvider = conn
-        ' Insert errors are only shown in a message box and are not rethrown. Neuer_Datensatz
-        ' below is set to True either way.
+        ' Insert errors are only shown in a message box and are not rethrown; Add_New then returns
+        ' 0 and leaves Neuer_Datensatz as it was.
         Try
             conn.OpenConnection()
             Insert()
-            conn.CloseConnection(True)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return 0
+        Finally
+            conn.CloseConnection(True)
         End Try
 
         Neuer_Datensatz = True

@@ -65,8 +65,11 @@ Public Class Personal
         cpMainConnectionProvider = conn
         iPersonalnr = New SqlTypes.SqlInt32(Nr)
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Try
         Catch ex As Exception
@@ -86,8 +89,11 @@ Public Class Personal
         daMutiert_am = New SqlTypes.SqlDateTime(Now)
         'open new connection and write the record to the database
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
@@ -112,8 +118,11 @@ Public Class Personal
         iMutierer = New SqlTypes.SqlInt32(Mitarbeiternr)
         'open new connection and insert the record into the database
         conn.OpenConnection()
-        Insert()
-        conn.CloseConnection(True)
+        Try
+            Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = True
         Return nr
     End Function
@@ -137,8 +146,11 @@ Public Class Personal
         iMutierer = New SqlTypes.SqlInt32(Mitarbeiternr)
         'open new connection and write the record to the database
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
 
     End Function
@@ -152,8 +164,11 @@ Public Class Personal
         cpMainConnectionProvider = conn
         'open new connection and delete the record from the database
         conn.OpenConnection()
-        MyBase.Delete()
-        conn.CloseConnection(True)
+        Try
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
@@ -180,8 +195,11 @@ Public Class Personal
         cpMainConnectionProvider = conn
         'open new connection and insert the record into the database
         conn.OpenConnection()
-        Insert()
-        conn.CloseConnection(True)
+        Try
+            Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = True
         Return nr
     End Function

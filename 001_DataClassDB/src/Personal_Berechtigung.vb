@@ -59,8 +59,11 @@ Public Class Personal_Berechtigung
         cpMainConnectionProvider = conn
         iPersonal_BerechtigungNr = New SqlTypes.SqlInt32(Nr)
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Try
         Catch ex As Exception
@@ -78,14 +81,17 @@ Public Class Personal_Berechtigung
         daMutiert_am = New SqlTypes.SqlDateTime(Now)
         'open new connection and write the record to the database
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
     ''' <summary>
     ''' Loads Basenr first unless it is 0, then inserts the loaded values under new audit stamps and
-    ''' returns the number drawn from the key table.
+    ''' returns the key that the insert gave the copy.
     ''' </summary>
     Public Function Create_Copy(Optional Basenr As Integer = 0) As Integer
         If Basenr <> 0 Then Get_Data(Basenr)
@@ -96,16 +102,19 @@ Public Class Personal_Berechtigung
         dbkey.Dispose()
 
         cpMainConnectionProvider = conn
-        iBerechtigungNr = New SqlTypes.SqlInt32(nr)
+        iPersonal_BerechtigungNr = New SqlTypes.SqlInt32(nr)
         daErstellt_am = New SqlTypes.SqlDateTime(Now)
         daMutiert_am = New SqlTypes.SqlDateTime(Now)
         iMutierer = New SqlTypes.SqlInt32(Mitarbeiternr)
         'open new connection and insert the record into the database
         conn.OpenConnection()
-        Insert()
-        conn.CloseConnection(True)
+        Try
+            Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = True
-        Return nr
+        Return iPersonal_BerechtigungNr.Value
     End Function
 
     ''' <summary>
@@ -125,8 +134,11 @@ Public Class Personal_Berechtigung
         iMutierer = New SqlTypes.SqlInt32(Mitarbeiternr)
         'open new connection and write the record to the database
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
     ''' <summary>
@@ -139,8 +151,11 @@ Public Class Personal_Berechtigung
         cpMainConnectionProvider = conn
         'open new connection and delete the record from the database
         conn.OpenConnection()
-        MyBase.Delete()
-        conn.CloseConnection(True)
+        Try
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
@@ -163,14 +178,15 @@ Public Class Personal_Berechtigung
         Try
             conn.OpenConnection()
             Insert()
-            conn.CloseConnection(True)
 
         Catch ex As Exception
 
-            ' An insert failure is only shown to the user; the method still flags the record as
-            ' new and returns the key field.
+            ' An insert failure is only shown to the user; the method then returns 0 and does not
+            ' flag the record as new.
             MsgBox(ex.Message)
-
+            Return 0
+        Finally
+            conn.CloseConnection(True)
         End Try
 
         Neuer_Datensatz = True

@@ -59,8 +59,11 @@ Public Class Personal_FunktionStelle
         cpMainConnectionProvider = conn
         iPersonal_FunktionStelleNr = New SqlTypes.SqlInt32(Nr)
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Try
         Catch ex As Exception
@@ -75,14 +78,17 @@ Public Class Personal_FunktionStelle
         daMutiert_am = New SqlTypes.SqlDateTime(Now)
         'open new connection and write the record to the database
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
     ''' <summary>
     ''' Loads Basenr unless it is 0, then inserts the loaded values under fresh audit stamps and
-    ''' returns the number drawn from the key table.
+    ''' returns the key that the insert gave the copy.
     ''' </summary>
     Public Function Create_Copy(Optional Basenr As Integer = 0) As Integer
         If Basenr <> 0 Then Get_Data(Basenr)
@@ -93,16 +99,19 @@ Public Class Personal_FunktionStelle
         dbkey.Dispose()
 
         cpMainConnectionProvider = conn
-        iFunktionStelleNr = New SqlTypes.SqlInt32(nr)
+        iPersonal_FunktionStelleNr = New SqlTypes.SqlInt32(nr)
         daErstellt_am = New SqlTypes.SqlDateTime(Now)
         daMutiert_am = New SqlTypes.SqlDateTime(Now)
         iMutierer = New SqlTypes.SqlInt32(Mitarbeiternr)
         'open new connection and insert the record into the database
         conn.OpenConnection()
-        Insert()
-        conn.CloseConnection(True)
+        Try
+            Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = True
-        Return nr
+        Return iPersonal_FunktionStelleNr.Value
     End Function
 
     ''' <summary>
@@ -122,8 +131,11 @@ Public Class Personal_FunktionStelle
         iMutierer = New SqlTypes.SqlInt32(Mitarbeiternr)
         'open new connection and write the record to the database
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
     ''' <summary>
@@ -136,15 +148,18 @@ Public Class Personal_FunktionStelle
         cpMainConnectionProvider = conn
         'open new connection and delete the record from the database
         conn.OpenConnection()
-        MyBase.Delete()
-        conn.CloseConnection(True)
+        Try
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
 
     ''' <summary>
     ''' Inserts an active link with sequence 0 and both object numbers 0. An insert failure is only
-    ''' shown in a message box, and the record is still flagged as new.
+    ''' shown in a message box, and 0 is returned without flagging the record as new.
     ''' </summary>
     Public Function Add_New() As Integer
         iFunktionStelleNr = 0
@@ -160,12 +175,13 @@ Public Class Personal_FunktionStelle
         Try
             conn.OpenConnection()
             Insert()
-            conn.CloseConnection(True)
 
         Catch ex As Exception
 
             MsgBox(ex.Message)
-
+            Return 0
+        Finally
+            conn.CloseConnection(True)
         End Try
 
         Neuer_Datensatz = True

@@ -48,8 +48,11 @@ Public Class Plattform
         cpMainConnectionProvider = conn
         iPlattformNr = Nr
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Try
 
         Catch ex As Exception
@@ -69,8 +72,11 @@ Public Class Plattform
         iMutierer = Mitarbeiternr
         daMutiert_am = Now
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
     End Function
@@ -98,8 +104,11 @@ Public Class Plattform
         daMutiert_am = Now
         iMutierer = Mitarbeiternr
         conn.OpenConnection()
-        Insert()
-        conn.CloseConnection(True)
+        Try
+            Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = True
 
 
@@ -123,8 +132,11 @@ Public Class Plattform
         daMutiert_am = Now
         iMutierer = Mitarbeiternr
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
 
     End Function
@@ -138,8 +150,11 @@ Public Class Plattform
         End If
         cpMainConnectionProvider = conn
         conn.OpenConnection()
-        MyBase.Delete()
-        conn.CloseConnection(True)
+        Try
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
     ''' <summary>
@@ -162,8 +177,11 @@ Public Class Plattform
         ''Daten speichern
         cpMainConnectionProvider = conn
         conn.OpenConnection()
-        Insert()
-        conn.CloseConnection(True)
+        Try
+            Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = True
         Return keyvalue
     End Function

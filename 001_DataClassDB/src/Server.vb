@@ -52,8 +52,11 @@ Public Sub Dispose()
         cpMainConnectionProvider = Globals.conn
         iServerNr = Nr
         Globals.conn.OpenConnection()
-        daten = SelectOne()
-        Globals.conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            Globals.conn.CloseConnection(True)
+        End Try
         Try
         Catch ex As Exception
         End Try
@@ -68,8 +71,11 @@ Public Sub Dispose()
         iMutierer = Globals.Mitarbeiternr
         daMutiert_am = Now
         Globals.conn.OpenConnection()
-        Update()
-        Globals.conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            Globals.conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
@@ -94,8 +100,11 @@ Public Sub Dispose()
         daMutiert_am = Now
         iMutierer = Globals.Mitarbeiternr
         Globals.conn.OpenConnection()
-        insert()
-        Globals.conn.CloseConnection(True)
+        Try
+            insert()
+        Finally
+            Globals.conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = True
         Create_Copy = keyvalue
     End Function
@@ -115,8 +124,11 @@ Public Sub Dispose()
         daMutiert_am = Now
         iMutierer = Globals.Mitarbeiternr
         Globals.conn.OpenConnection()
-        Update()
-        Globals.conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            Globals.conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
     ''' <summary>
@@ -129,8 +141,11 @@ Public Sub Dispose()
         End If
         cpMainConnectionProvider = Globals.conn
         Globals.conn.OpenConnection()
-        MyBase.Delete()
-        Globals.conn.CloseConnection(True)
+        Try
+            MyBase.Delete()
+        Finally
+            Globals.conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
     ''' <summary>
@@ -152,8 +167,11 @@ Public Sub Dispose()
         iMutierer = Globals.Mitarbeiternr
         cpMainConnectionProvider = Globals.conn
         Globals.conn.OpenConnection()
-        insert()
-        Globals.conn.CloseConnection(True)
+        Try
+            insert()
+        Finally
+            Globals.conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = True
         Add_New = keyvalue
     End Function

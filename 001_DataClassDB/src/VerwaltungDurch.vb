@@ -43,8 +43,11 @@ Public Class VerwaltungDurch
         cpMainConnectionProvider = conn
         iVerwaltung_durchNr = Nr
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Try
 
         Catch ex As Exception
@@ -62,8 +65,11 @@ Public Class VerwaltungDurch
         iMutierer = Mitarbeiternr
         daMutiert_am = Now
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
     End Function
@@ -88,8 +94,11 @@ Public Class VerwaltungDurch
         daMutiert_am = Now
         iMutierer = Mitarbeiternr
         conn.OpenConnection()
-        Insert()
-        conn.CloseConnection(True)
+        Try
+            Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = True
 
 
@@ -109,8 +118,11 @@ Public Class VerwaltungDurch
         daMutiert_am = Now
         iMutierer = Mitarbeiternr
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
 
     End Function
@@ -123,8 +135,11 @@ Public Class VerwaltungDurch
         End If
         cpMainConnectionProvider = conn
         conn.OpenConnection()
-        MyBase.Delete()
-        conn.CloseConnection(True)
+        Try
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
     ''' <summary>
@@ -148,8 +163,11 @@ Public Class VerwaltungDurch
         iParentID = 0
         ''Daten speichern
         conn.OpenConnection()
-        Insert()
-        conn.CloseConnection(True)
+        Try
+            Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = True
         Return keyvalue
     End Function

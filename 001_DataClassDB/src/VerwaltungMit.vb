@@ -54,8 +54,11 @@ Public Class VerwaltungMit
         iVerwaltung_mitNr = Nr
 
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Try
         Catch ex As Exception
@@ -75,8 +78,11 @@ Public Class VerwaltungMit
         daMutiert_am = Now()
 
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
 
@@ -103,8 +109,11 @@ Public Class VerwaltungMit
         iMutierer = Mitarbeiternr
 
         conn.OpenConnection()
-        Insert()
-        conn.CloseConnection(True)
+        Try
+            Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = True
         Return CInt(newNr)
@@ -126,8 +135,11 @@ Public Class VerwaltungMit
         iMutierer = Mitarbeiternr
 
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
 
@@ -141,8 +153,11 @@ Public Class VerwaltungMit
         cpMainConnectionProvider = conn
 
         conn.OpenConnection()
-        MyBase.Delete()
-        conn.CloseConnection(True)
+        Try
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
         Return Nothing
@@ -169,8 +184,11 @@ Public Class VerwaltungMit
         iParentID = 0
 
         conn.OpenConnection()
-        Insert()
-        conn.CloseConnection(True)
+        Try
+            Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = True
 

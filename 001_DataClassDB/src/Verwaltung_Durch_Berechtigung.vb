@@ -44,8 +44,11 @@ Public Class Verwaltung_Durch_Berechtigung : Inherits DB.clsVerwaltung_Durch_Ber
         cpMainConnectionProvider = Globals.conn
         iVerwaltung_Durch_BerechtigungNr = Nr
         Globals.conn.OpenConnection()
-        daten = SelectOne()
-        Globals.conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            Globals.conn.CloseConnection(True)
+        End Try
         Try
 
         Catch ex As Exception
@@ -58,14 +61,18 @@ Public Class Verwaltung_Durch_Berechtigung : Inherits DB.clsVerwaltung_Durch_Ber
         iMutierer = Globals.Mitarbeiternr
         daMutiert_am = Now
         Globals.conn.OpenConnection()
-        Update()
-        Globals.conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            Globals.conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
 
     ''' <summary>
     ''' With a nonzero Basenr, that link is loaded first and its values are inserted again. The key
-    ''' from the key table is written into iBerechtigungNr.
+    ''' from the key table is written into the key field; the key that the insert gives the copy is
+    ''' returned.
     ''' </summary>
     Public Function Create_Copy(Optional Basenr As Integer = 0) As Integer
         If Basenr <> 0 Then
@@ -77,15 +84,18 @@ Public Class Verwaltung_Durch_Berechtigung : Inherits DB.clsVerwaltung_Durch_Ber
         keyvalue = kTable.get_dbkey("Verwaltung_Durch_Berechtigung")
         kTable.Dispose()
         cpMainConnectionProvider = Globals.conn
-        iBerechtigungNr = keyvalue
+        iVerwaltung_Durch_BerechtigungNr = keyvalue
         daErstellt_am = Now
         daMutiert_am = Now
         iMutierer = Globals.Mitarbeiternr
         Globals.conn.OpenConnection()
-        insert()
-        Globals.conn.CloseConnection(True)
+        Try
+            insert()
+        Finally
+            Globals.conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = True
-        Create_Copy = keyvalue
+        Create_Copy = iVerwaltung_Durch_BerechtigungNr.Value
     End Function
     ''' <summary>
     ''' Soft delete: only sets bAktiv to False. An already inactive link is left unchanged.
@@ -101,8 +111,11 @@ Public Class Verwaltung_Durch_Berechtigung : Inherits DB.clsVerwaltung_Durch_Ber
         daMutiert_am = Now
         iMutierer = Globals.Mitarbeiternr
         Globals.conn.OpenConnection()
-        Update()
-        Globals.conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            Globals.conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
     ''' <summary>
@@ -115,13 +128,17 @@ Public Class Verwaltung_Durch_Berechtigung : Inherits DB.clsVerwaltung_Durch_Ber
         End If
         cpMainConnectionProvider = Globals.conn
         Globals.conn.OpenConnection()
-        MyBase.Delete()
-        Globals.conn.CloseConnection(True)
+        Try
+            MyBase.Delete()
+        Finally
+            Globals.conn.CloseConnection(True)
+        End Try
         Neuer_Datensatz = False
     End Function
     ''' <summary>
     ''' Inserts an active link with both ends set to 0. No key is taken from the key table; the
-    ''' returned value is whatever iVerwaltung_Durch_BerechtigungNr holds after the insert.
+    ''' returned value is whatever iVerwaltung_Durch_BerechtigungNr holds after the insert, or 0 when
+    ''' the insert failed.
     ''' </summary>
     Public Function Add_New() As Integer
         iBerechtigungNr = 0
@@ -136,9 +153,11 @@ Public Class Verwaltung_Durch_Berechtigung : Inherits DB.clsVerwaltung_Durch_Ber
         Try
             Globals.conn.OpenConnection()
             insert()
-            Globals.conn.CloseConnection(True)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return 0
+        Finally
+            Globals.conn.CloseConnection(True)
         End Try
         Neuer_Datensatz = True
         Return iVerwaltung_Durch_BerechtigungNr.Value

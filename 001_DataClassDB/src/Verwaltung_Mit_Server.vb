@@ -62,8 +62,11 @@ Public Class Verwaltung_Mit_Server
         iVerwaltung_Mit_ServerNr = New SqlTypes.SqlInt32(Nr)
 
         conn.OpenConnection()
-        daten = Me.SelectOne
-        conn.CloseConnection(True)
+        Try
+            daten = Me.SelectOne
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Try
 
@@ -83,15 +86,18 @@ Public Class Verwaltung_Mit_Server
         Me.daMutiert_am = New SqlTypes.SqlDateTime(Now)
 
         conn.OpenConnection()
-        Me.Update()
-        conn.CloseConnection(True)
+        Try
+            Me.Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
     End Function
 
     ''' <summary>
     ''' With Basenr 0 the current in-memory values are inserted. Otherwise that row is loaded first,
-    ''' so the copy carries its fields. Returns the key drawn from the key table.
+    ''' so the copy carries its fields. Returns the key that the insert gave the copy.
     ''' </summary>
     Public Function Create_Copy(Optional Basenr As Integer = 0) As Integer
         If Basenr <> 0 Then
@@ -105,18 +111,21 @@ Public Class Verwaltung_Mit_Server
         TMykey.Dispose()
 
         Me.cpMainConnectionProvider = conn
-        Me.iServerNr = New SqlTypes.SqlInt32(KeyField)
+        Me.iVerwaltung_Mit_ServerNr = New SqlTypes.SqlInt32(KeyField)
         Me.daErstellt_am = New SqlTypes.SqlDateTime(Now)
         Me.daMutiert_am = New SqlTypes.SqlDateTime(Now)
         Me.iMutierer = New SqlTypes.SqlInt32(Mitarbeiternr)
 
         conn.OpenConnection()
-        Me.Insert()
-        conn.CloseConnection(True)
+        Try
+            Me.Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = True
 
-        Return KeyField
+        Return Me.iVerwaltung_Mit_ServerNr.Value
     End Function
 
     ''' <summary>
@@ -136,8 +145,11 @@ Public Class Verwaltung_Mit_Server
 
 
         conn.OpenConnection()
-        Me.Update()
-        conn.CloseConnection(True)
+        Try
+            Me.Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
     End Function
@@ -153,8 +165,11 @@ Public Class Verwaltung_Mit_Server
         Me.cpMainConnectionProvider = conn
 
         conn.OpenConnection()
-        MyBase.Delete()
-        conn.CloseConnection(True)
+        Try
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Neuer_Datensatz = False
     End Function
@@ -182,10 +197,12 @@ Public Class Verwaltung_Mit_Server
 
             conn.OpenConnection()
             Insert()
-            conn.CloseConnection(True)
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return 0
+        Finally
+            conn.CloseConnection(True)
         End Try
 
 

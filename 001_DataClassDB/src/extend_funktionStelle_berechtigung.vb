@@ -66,8 +66,11 @@ Public Class FunktionStelle_Berechtigung
         Me.iFunktionstelle_BerechtigungNr = Nr
 
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Try
 
@@ -90,14 +93,18 @@ Public Class FunktionStelle_Berechtigung
         Me.daMutiert_am = Now
 
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Me.Neuer_Datensatz = False
     End Function
 
     ''' <summary>
     ''' Basenr 0 copies the record already in memory; any other value loads that row first. A new
-    ''' key is drawn from the key table for this table name and returned.
+    ''' key is drawn from the key table for this table name; the key that the insert gives the copy
+    ''' is returned.
     ''' </summary>
     Public Function Create_Copy(Optional Basenr As Integer = 0) As Integer
         Dim key As Long
@@ -113,17 +120,20 @@ Public Class FunktionStelle_Berechtigung
 
         cpMainConnectionProvider = conn
 
-        Me.iBerechtigungNr = key
+        Me.iFunktionstelle_BerechtigungNr = key
         Me.daErstellt_am = Now
         Me.daMutiert_am = Now
         Me.iMutierer = Mitarbeiternr
 
         conn.OpenConnection()
-        Me.Insert()
-        conn.CloseConnection(True)
+        Try
+            Me.Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Me.Neuer_Datensatz = True
-        Return key
+        Return Me.iFunktionstelle_BerechtigungNr.Value
     End Function
     ''' <summary>
     ''' Soft delete through bAktiv. Calling it again on an inactive row returns at once without
@@ -140,8 +150,11 @@ Public Class FunktionStelle_Berechtigung
         Me.iMutierer = Mitarbeiternr
 
         conn.OpenConnection()
-        update()
-        conn.CloseConnection(True)
+        Try
+            update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Me.Neuer_Datensatz = False
     End Function
     ''' <summary>
@@ -153,13 +166,16 @@ Public Class FunktionStelle_Berechtigung
         cpMainConnectionProvider = conn
 
         conn.OpenConnection()
-        MyBase.Delete()
-        conn.CloseConnection(True)
+        Try
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Me.Neuer_Datensatz = False
     End Function
     ''' <summary>
     ''' Both linked numbers start at 0 and must be set through Set_ObjektNr1 and Set_ObjektNr2.
-    ''' Returns the key field after the insert; an insert error only shows a message box.
+    ''' Returns the key field after the insert; an insert error shows a message box and returns 0.
     ''' </summary>
     Public Overloads Function Add_New() As Integer
         'Hier Defaultwerte setzen
@@ -182,9 +198,11 @@ Public Class FunktionStelle_Berechtigung
         Try
             conn.OpenConnection()
             MyBase.Insert()
-            conn.CloseConnection(True)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return 0
+        Finally
+            conn.CloseConnection(True)
         End Try
         Me.Neuer_Datensatz = True
         Return Me.iFunktionstelle_BerechtigungNr.Value
@@ -273,8 +291,11 @@ Public Class FunktionStelle_Plattform
         Me.iFunktionStelle_PlattformNr = Nr
 
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Try
 
@@ -293,14 +314,17 @@ Public Class FunktionStelle_Plattform
         Me.daMutiert_am = Now
 
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Me.Neuer_Datensatz = False
     End Function
 
     ''' <summary>
     ''' A non-zero Basenr loads that row first. A new key comes from the key table under
-    ''' "FunktionStelle_Plattform" and is returned.
+    ''' "FunktionStelle_Plattform"; the key that the insert gives the copy is returned.
     ''' </summary>
     Public Function Create_Copy(Optional Basenr As Integer = 0) As Integer
         Dim key As Long
@@ -316,17 +340,20 @@ Public Class FunktionStelle_Plattform
 
         cpMainConnectionProvider = conn
 
-        Me.iPlattformNr = key
+        Me.iFunktionStelle_PlattformNr = key
         Me.daErstellt_am = Now
         Me.daMutiert_am = Now
         Me.iMutierer = Mitarbeiternr
 
         conn.OpenConnection()
-        Me.Insert()
-        conn.CloseConnection(True)
+        Try
+            Me.Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Me.Neuer_Datensatz = True
-        Return key
+        Return Me.iFunktionStelle_PlattformNr.Value
     End Function
     ''' <summary>
     ''' Clears bAktiv instead of removing the row. An already inactive row is skipped, so its stamps
@@ -343,8 +370,11 @@ Public Class FunktionStelle_Plattform
         Me.iMutierer = Mitarbeiternr
 
         conn.OpenConnection()
-        update()
-        conn.CloseConnection(True)
+        Try
+            update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Me.Neuer_Datensatz = False
     End Function
     ''' <summary>
@@ -356,12 +386,15 @@ Public Class FunktionStelle_Plattform
         cpMainConnectionProvider = conn
 
         conn.OpenConnection()
-        MyBase.Delete()
-        conn.CloseConnection(True)
+        Try
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Me.Neuer_Datensatz = False
     End Function
     ''' <summary>
-    ''' Defaults: both links 0, sequence 1, active. Insert errors only show a message box.
+    ''' Defaults: both links 0, sequence 1, active. Insert errors show a message box and return 0.
     ''' </summary>
     Public Overloads Function Add_New() As Integer
         'Hier Defaultwerte setzen
@@ -384,9 +417,11 @@ Public Class FunktionStelle_Plattform
         Try
             conn.OpenConnection()
             MyBase.Insert()
-            conn.CloseConnection(True)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return 0
+        Finally
+            conn.CloseConnection(True)
         End Try
         Me.Neuer_Datensatz = True
         Return Me.iFunktionStelle_PlattformNr.Value
@@ -470,8 +505,11 @@ Public Class FunktionStelle_Server
         Me.iFunktionstelle_ServerNr = Nr
 
         conn.OpenConnection()
-        daten = SelectOne()
-        conn.CloseConnection(True)
+        Try
+            daten = SelectOne()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Try
 
@@ -490,14 +528,17 @@ Public Class FunktionStelle_Server
         Me.daMutiert_am = Now
 
         conn.OpenConnection()
-        Update()
-        conn.CloseConnection(True)
+        Try
+            Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Me.Neuer_Datensatz = False
     End Function
 
     ''' <summary>
     ''' A non-zero Basenr loads that row first. A new key comes from the key table under
-    ''' "FunktionStelle_Server" and is returned.
+    ''' "FunktionStelle_Server"; the key that the insert gives the copy is returned.
     ''' </summary>
     Public Function Create_Copy(Optional Basenr As Integer = 0) As Integer
         Dim key As Long
@@ -513,17 +554,20 @@ Public Class FunktionStelle_Server
 
         cpMainConnectionProvider = conn
 
-        Me.iServerNr = key
+        Me.iFunktionstelle_ServerNr = key
         Me.daErstellt_am = Now
         Me.daMutiert_am = Now
         Me.iMutierer = Mitarbeiternr
 
         conn.OpenConnection()
-        Me.Insert()
-        conn.CloseConnection(True)
+        Try
+            Me.Insert()
+        Finally
+            conn.CloseConnection(True)
+        End Try
 
         Me.Neuer_Datensatz = True
-        Return key
+        Return Me.iFunktionstelle_ServerNr.Value
     End Function
     ''' <summary>
     ''' Soft delete. Returns early for an already inactive row.
@@ -539,8 +583,11 @@ Public Class FunktionStelle_Server
         Me.iMutierer = Mitarbeiternr
 
         conn.OpenConnection()
-        update()
-        conn.CloseConnection(True)
+        Try
+            update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Me.Neuer_Datensatz = False
     End Function
     Public Overloads Function Delete(Optional Basenr As Integer = 0) As Integer
@@ -549,8 +596,11 @@ Public Class FunktionStelle_Server
         cpMainConnectionProvider = conn
 
         conn.OpenConnection()
-        MyBase.Delete()
-        conn.CloseConnection(True)
+        Try
+            MyBase.Delete()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         Me.Neuer_Datensatz = False
     End Function
     ''' <summary>
@@ -577,9 +627,11 @@ Public Class FunktionStelle_Server
         Try
             conn.OpenConnection()
             MyBase.Insert()
-            conn.CloseConnection(True)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return 0
+        Finally
+            conn.CloseConnection(True)
         End Try
         Me.Neuer_Datensatz = True
         Return Me.iFunktionstelle_ServerNr.Value

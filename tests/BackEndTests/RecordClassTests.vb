@@ -76,15 +76,26 @@ Public Class RecordClassTests
         Assert.True(CBool(loaded.daten.Rows(0)("Aktiv")))
         Assert.Equal("Muster Hans, T4711", CStr(loaded.MutiererText))
 
-        loaded.Create_Copy()
-        Dim copy As Integer = loaded.Get_Keyvalue()
+        Dim copy As Integer = loaded.Create_Copy()
         Assert.NotEqual(key, copy)
+        Assert.Equal(copy, CInt(loaded.Get_Keyvalue()))
         Dim copied As Object = DataClass.CreateNew("_DataClass.DB." & name)
         copied.Get_Data(copy)
-        Assert.Equal(1, CInt(copied.daten.Rows.Count))
+        Assert.Equal(-11, CInt(copied.daten.Rows(0)(1)))
+        Assert.Equal(-22, CInt(copied.daten.Rows(0)(2)))
         copied.Delete()
 
         DeactivateTwiceThenDelete(dc, name, key)
+
+        ' With the database out of reach, Add_New shows the error and returns 0, not a record.
+        Dim failing As Object = DataClass.CreateNew("_DataClass.DB." & name)
+        dc.ConnectionString = "Data Source=127.0.0.1,1;Connect Timeout=1"
+        Try
+            Assert.Equal(0, CInt(failing.Add_New()))
+            Assert.False(CBool(failing.Neuer_Datensatz))
+        Finally
+            dc.ConnectionString = TestDatabase.ConnectionString
+        End Try
     End Sub
 
     ''' <summary>

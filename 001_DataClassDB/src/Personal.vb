@@ -268,7 +268,7 @@ Public Class Personal
             da.Fill(res)
             Return res
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         Finally
             con.Close()
         End Try

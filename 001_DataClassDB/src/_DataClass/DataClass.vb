@@ -529,6 +529,8 @@ Public Class DataClass
             Adapter.SelectCommand = Command
             Adapter.Fill(Dset)
 
+            Return True
+
         Catch x As Exception
 
             MsgBox(x.Message)
@@ -666,6 +668,8 @@ Public Class DataClass
 
             Adapter.SelectCommand = Command
             Adapter.Fill(Dset)
+
+            Return True
 
         Catch x As Exception
 

@@ -27,21 +27,21 @@ Public Class Berechtigung_Plattform : Inherits _DataClass.DB.clsBerechtigung_Pla
       End Try
    End Sub
    Public Function Get_Mutierer(ByVal nr As Integer) As String
-      Dim mit As New _DataClass.DB.clsMitarbeiter
+      Dim mitarbeiter As New _DataClass.DB.clsMitarbeiter
       Dim dat As New DataTable
 
-      mit.cpMainConnectionProvider = conn
+      mitarbeiter.cpMainConnectionProvider = conn
 
-      mit.iMitarbeiternr = nr
-      dat = mit.SelectOne
+      mitarbeiter.iMitarbeiternr = nr
+      dat = mitarbeiter.SelectOne
       If dat.Rows.Count = 0 Then
          ' No employee row matches, so the raw number is shown in braces, e.g. 42 gives "{42}".
          Get_Mutierer = "{" & nr.ToString & "}"
       Else
          ' Display format is "Name Vorname, Tgnummer".
-         Get_Mutierer = mit.sName.ToString & " " & mit.sVorname.ToString & ", " & mit.sTgnummer.ToString
+         Get_Mutierer = mitarbeiter.sName.ToString & " " & mitarbeiter.sVorname.ToString & ", " & mitarbeiter.sTgnummer.ToString
       End If
-      mit.Dispose()
+      mitarbeiter.Dispose()
       dat.Dispose()
    End Function
 
@@ -80,13 +80,13 @@ Public Class Berechtigung_Plattform : Inherits _DataClass.DB.clsBerechtigung_Pla
       If Not (Basenr = 0) Then
          Get_Data(Basenr)
       End If
-      Dim iToken As New _DataClass.DB.clsMyKey_Tabelle
-      iToken.cpMainConnectionProvider = conn
-      Dim lToken As Long
-      lToken = iToken.get_dbkey("Berechtigung_Plattform")
-      iToken.Dispose()
+      Dim keytable As New _DataClass.DB.clsMyKey_Tabelle
+      keytable.cpMainConnectionProvider = conn
+      Dim nr As Long
+      nr = keytable.get_dbkey("Berechtigung_Plattform")
+      keytable.Dispose()
       cpMainConnectionProvider = conn
-      iBerechtigung_PlattformNr = CInt(lToken)
+      iBerechtigung_PlattformNr = CInt(nr)
       daErstellt_am = Now
       daMutiert_am = Now
       iMutierer = Mitarbeiternr

@@ -199,12 +199,12 @@ Public Class Funktionstelle
     ''' </summary>
     Public Function get_FunktionStelle_by_Funktionstelle(ByVal Funktionstelle As String) As Boolean
         Dim acommand As SqlClient.SqlCommand
-        Dim aVconnection As SqlClient.SqlConnection
+        Dim aconnection As SqlClient.SqlConnection
 
         acommand = New SqlClient.SqlCommand
-        aVconnection = New SqlClient.SqlConnection
+        aconnection = New SqlClient.SqlConnection
 
-        aVconnection.ConnectionString = sConnectionString
+        aconnection.ConnectionString = sConnectionString
 
         acommand.CommandText = "dbo.sp_get_funktionstelle_by_funktionstelle"
         acommand.CommandType = CommandType.StoredProcedure
@@ -219,20 +219,20 @@ Public Class Funktionstelle
         ' An output varchar needs a size; values longer than 1024 characters are cut.
         acommand.Parameters(1).Size = 1024
 
-        acommand.Connection = aVconnection
+        acommand.Connection = aconnection
 
-        aVconnection.Open()
+        aconnection.Open()
         Try
             acommand.ExecuteNonQuery()
 
-            ' Get_Data reads through conn, not through aVconnection.
+            ' Get_Data reads through conn, not through aconnection.
             Get_Data(CInt(acommand.Parameters(1).Value))
 
             Return True
         Catch ex As Exception
             Return False
         Finally
-            aVconnection.Close()
+            aconnection.Close()
         End Try
     End Function
 

@@ -41,17 +41,17 @@ Public Class Personal
     ''' </summary>
     Public Function Get_Mutierer(ByVal nr As Integer) As String
 
-        Dim dbtable As New _DataClass.DB.clsMitarbeiter
+        Dim mitarbeiter As New _DataClass.DB.clsMitarbeiter
         Dim tb As New DataTable
-        dbtable.cpMainConnectionProvider = conn
-        dbtable.iMitarbeiternr = New SqlTypes.SqlInt32(nr)
-        tb = dbtable.SelectOne
+        mitarbeiter.cpMainConnectionProvider = conn
+        mitarbeiter.iMitarbeiternr = New SqlTypes.SqlInt32(nr)
+        tb = mitarbeiter.SelectOne
         If tb.Rows.Count = 0 Then
             Get_Mutierer = "{" & nr.ToString & "}"
         Else
-            Get_Mutierer = dbtable.sName.ToString + " " + dbtable.sVorname.ToString + ", " + dbtable.sTgnummer.ToString
+            Get_Mutierer = mitarbeiter.sName.ToString + " " + mitarbeiter.sVorname.ToString + ", " + mitarbeiter.sTgnummer.ToString
         End If
-        dbtable.Dispose()
+        mitarbeiter.Dispose()
         tb.Dispose()
     End Function
 
@@ -279,24 +279,24 @@ Public Class Personal
     ''' Userid, where Userid is filled from TGNUmmer.
     ''' </summary>
     Public Function Get_aktives_Personal() As DataTable
-        Dim dbltz As New DB.clsPersonal
-        dbltz.cpMainConnectionProvider = conn
-        Dim tb1 As DataTable = New DataTable
-        tb1 = dbltz.SelectAll
-        Dim tb2 As DataTable = New DataTable
-        tb2.Columns.Add("Nr")
-        tb2.Columns.Add("Name")
-        tb2.Columns.Add("Userid")
-        For Each rRow As DataRow In tb1.Rows
+        Dim personaltabelle As New DB.clsPersonal
+        personaltabelle.cpMainConnectionProvider = conn
+        Dim allePersonen As DataTable = New DataTable
+        allePersonen = personaltabelle.SelectAll
+        Dim aktivePersonen As DataTable = New DataTable
+        aktivePersonen.Columns.Add("Nr")
+        aktivePersonen.Columns.Add("Name")
+        aktivePersonen.Columns.Add("Userid")
+        For Each rRow As DataRow In allePersonen.Rows
             If rRow.Item("aktiv") = True And rRow.Item("Name") <> "" Then
                 Dim rRowNeu As DataRow
-                rRowNeu = tb2.NewRow
+                rRowNeu = aktivePersonen.NewRow
                 rRowNeu(0) = rRow.Item("PersonalNr")
                 rRowNeu(1) = rRow.Item("Name")
                 rRowNeu(2) = rRow.Item("TGNUmmer")
-                tb2.Rows.Add(rRowNeu)
+                aktivePersonen.Rows.Add(rRowNeu)
             End If
         Next
-        Get_aktives_Personal = tb2
+        Get_aktives_Personal = aktivePersonen
     End Function
 End Class

@@ -39,17 +39,17 @@ Public Class Personal_Berechtigung
     ''' </summary>
     Public Function Get_Mutierer(ByVal nr As Integer) As String
 
-        Dim dbtable As New _DataClass.DB.clsMitarbeiter
+        Dim mitarbeiter As New _DataClass.DB.clsMitarbeiter
         Dim tb As New DataTable
-        dbtable.cpMainConnectionProvider = conn
-        dbtable.iMitarbeiternr = New SqlTypes.SqlInt32(nr)
-        tb = dbtable.SelectOne
+        mitarbeiter.cpMainConnectionProvider = conn
+        mitarbeiter.iMitarbeiternr = New SqlTypes.SqlInt32(nr)
+        tb = mitarbeiter.SelectOne
         If tb.Rows.Count = 0 Then
             Get_Mutierer = "{" & nr.ToString & "}"
         Else
-            Get_Mutierer = dbtable.sName.ToString + " " + dbtable.sVorname.ToString + ", " + dbtable.sTgnummer.ToString
+            Get_Mutierer = mitarbeiter.sName.ToString + " " + mitarbeiter.sVorname.ToString + ", " + mitarbeiter.sTgnummer.ToString
         End If
-        dbtable.Dispose()
+        mitarbeiter.Dispose()
         tb.Dispose()
     End Function
 

@@ -30,18 +30,18 @@ Public Sub Dispose()
     ''' matches, it returns the number in braces, e.g. 42 gives "{42}".
     ''' </summary>
     Public Function Get_Mutierer(nr As Integer) As String
-        Dim DB As New DB.clsMitarbeiter
-        Dim ds As New DataTable
-        DB.cpMainConnectionProvider = Globals.conn
-        DB.iMitarbeiternr = nr
-        ds = DB.SelectOne
-        If ds.Rows.Count = 0 Then
+        Dim mitarbeiter As New DB.clsMitarbeiter
+        Dim tbl As New DataTable
+        mitarbeiter.cpMainConnectionProvider = Globals.conn
+        mitarbeiter.iMitarbeiternr = nr
+        tbl = mitarbeiter.SelectOne
+        If tbl.Rows.Count = 0 Then
             Get_Mutierer = "{" & nr.ToString & "}"
         Else
-            Get_Mutierer = CType(DB.sName.ToString & " " & DB.sVorname.ToString & ", " & DB.sTgnummer.ToString, String)
+            Get_Mutierer = CType(mitarbeiter.sName.ToString & " " & mitarbeiter.sVorname.ToString & ", " & mitarbeiter.sTgnummer.ToString, String)
         End If
-        DB.Dispose()
-        ds.Dispose()
+        mitarbeiter.Dispose()
+        tbl.Dispose()
     End Function
 
     ''' <summary>
@@ -183,31 +183,31 @@ Public Sub Dispose()
     ''' read; Objektnr2 and Objektnr3 are unused and sent as 0.
     ''' </summary>
     Public Function Get_Verwaltung_mit() As Integer
-        Dim ref_create As New SqlClient.SqlCommand
+        Dim ref_command As New SqlClient.SqlCommand
         ' A separate connection built from Globals.sConnectionString is used, independent of the
         ' open and close calls on Globals.conn.
         Dim ref_connect As New SqlClient.SqlConnection
         Dim ref_Adapter As New SqlClient.SqlDataAdapter("", ref_connect)
         Dim ref_DS As New DataSet
-        ref_create.CommandText = "sp_getset_verwaltung_mit"
-        ref_create.Parameters.Add("@Objekt", SqlDbType.VarChar, 255)
-        ref_create.Parameters.Add("@Objektnr", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Objektnr2", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Objektnr3", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Fnkt", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Mitarbeiternr", SqlDbType.Int, 4)
-        ref_create.Parameters(0).Value = "Server"
-        ref_create.Parameters(1).Value = iServerNr.Value
-        ref_create.Parameters(2).Value = 0
-        ref_create.Parameters(3).Value = 0
-        ref_create.Parameters(4).Value = 1
-        ref_create.Parameters(5).Value = Globals.Mitarbeiternr
-        ref_create.CommandType = CommandType.StoredProcedure
-        ref_create.Connection = ref_connect
+        ref_command.CommandText = "sp_getset_verwaltung_mit"
+        ref_command.Parameters.Add("@Objekt", SqlDbType.VarChar, 255)
+        ref_command.Parameters.Add("@Objektnr", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Objektnr2", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Objektnr3", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Fnkt", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Mitarbeiternr", SqlDbType.Int, 4)
+        ref_command.Parameters(0).Value = "Server"
+        ref_command.Parameters(1).Value = iServerNr.Value
+        ref_command.Parameters(2).Value = 0
+        ref_command.Parameters(3).Value = 0
+        ref_command.Parameters(4).Value = 1
+        ref_command.Parameters(5).Value = Globals.Mitarbeiternr
+        ref_command.CommandType = CommandType.StoredProcedure
+        ref_command.Connection = ref_connect
         Try
             ref_connect.ConnectionString = Globals.sConnectionString
             ref_connect.Open()
-            ref_Adapter.SelectCommand = ref_create
+            ref_Adapter.SelectCommand = ref_command
             ref_Adapter.Fill(ref_DS)
             ' Only the first column of the first row is returned. An empty result gives -99.
             If ref_DS.Tables(0).Rows.Count > 0 Then
@@ -221,36 +221,36 @@ Public Sub Dispose()
             ref_connect.Close()
             ref_Adapter.Dispose()
             ref_DS.Dispose()
-            ref_create.Dispose()
+            ref_command.Dispose()
         End Try
     End Function
     ''' <summary>
     ''' Same read as Get_Verwaltung_mit, but for the "managed by" link.
     ''' </summary>
     Public Function Get_Verwaltung_Durch() As Integer
-        Dim ref_create As New SqlClient.SqlCommand
+        Dim ref_command As New SqlClient.SqlCommand
         Dim ref_connect As New SqlClient.SqlConnection
         Dim ref_Adapter As New SqlClient.SqlDataAdapter("", ref_connect)
         Dim ref_DS As New DataSet
-        ref_create.CommandText = "sp_getset_verwaltung_Durch"
-        ref_create.Parameters.Add("@Objekt", SqlDbType.VarChar, 255)
-        ref_create.Parameters.Add("@Objektnr", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Objektnr2", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Objektnr3", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Fnkt", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Mitarbeiternr", SqlDbType.Int, 4)
-        ref_create.Parameters(0).Value = "Server"
-        ref_create.Parameters(1).Value = iServerNr.Value
-        ref_create.Parameters(2).Value = 0
-        ref_create.Parameters(3).Value = 0
-        ref_create.Parameters(4).Value = 1
-        ref_create.Parameters(5).Value = Globals.Mitarbeiternr
-        ref_create.CommandType = CommandType.StoredProcedure
-        ref_create.Connection = ref_connect
+        ref_command.CommandText = "sp_getset_verwaltung_Durch"
+        ref_command.Parameters.Add("@Objekt", SqlDbType.VarChar, 255)
+        ref_command.Parameters.Add("@Objektnr", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Objektnr2", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Objektnr3", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Fnkt", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Mitarbeiternr", SqlDbType.Int, 4)
+        ref_command.Parameters(0).Value = "Server"
+        ref_command.Parameters(1).Value = iServerNr.Value
+        ref_command.Parameters(2).Value = 0
+        ref_command.Parameters(3).Value = 0
+        ref_command.Parameters(4).Value = 1
+        ref_command.Parameters(5).Value = Globals.Mitarbeiternr
+        ref_command.CommandType = CommandType.StoredProcedure
+        ref_command.Connection = ref_connect
         Try
             ref_connect.ConnectionString = Globals.sConnectionString
             ref_connect.Open()
-            ref_Adapter.SelectCommand = ref_create
+            ref_Adapter.SelectCommand = ref_command
             ref_Adapter.Fill(ref_DS)
             If ref_DS.Tables(0).Rows.Count > 0 Then
                 Get_Verwaltung_Durch = CType(ref_DS.Tables(0).Rows(0).Item(0), Long)
@@ -263,7 +263,7 @@ Public Sub Dispose()
             ref_connect.Close()
             ref_Adapter.Dispose()
             ref_DS.Dispose()
-            ref_create.Dispose()
+            ref_command.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -271,29 +271,29 @@ Public Sub Dispose()
     ''' Objektnr3. Any result set is read and then discarded, and the return value is always 0.
     ''' </summary>
     Public Function Set_Verwaltung_mit(Keyvalue As Integer, keyvalue1 As Integer) As Integer
-        Dim ref_create As New SqlClient.SqlCommand
+        Dim ref_command As New SqlClient.SqlCommand
         Dim ref_connect As New SqlClient.SqlConnection
         Dim ref_Adapter As New SqlClient.SqlDataAdapter("", ref_connect)
         Dim ref_DS As New DataSet
-        ref_create.CommandText = "sp_getset_verwaltung_mit"
-        ref_create.Parameters.Add("@Objekt", SqlDbType.VarChar, 255)
-        ref_create.Parameters.Add("@Objektnr", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Objektnr2", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Objektnr3", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Fnkt", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Mitarbeiternr", SqlDbType.Int, 4)
-        ref_create.Parameters(0).Value = "Server"
-        ref_create.Parameters(1).Value = iServerNr.Value
-        ref_create.Parameters(2).Value = Keyvalue
-        ref_create.Parameters(3).Value = keyvalue1
-        ref_create.Parameters(4).Value = 2
-        ref_create.Parameters(5).Value = Globals.Mitarbeiternr
-        ref_create.CommandType = CommandType.StoredProcedure
-        ref_create.Connection = ref_connect
+        ref_command.CommandText = "sp_getset_verwaltung_mit"
+        ref_command.Parameters.Add("@Objekt", SqlDbType.VarChar, 255)
+        ref_command.Parameters.Add("@Objektnr", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Objektnr2", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Objektnr3", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Fnkt", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Mitarbeiternr", SqlDbType.Int, 4)
+        ref_command.Parameters(0).Value = "Server"
+        ref_command.Parameters(1).Value = iServerNr.Value
+        ref_command.Parameters(2).Value = Keyvalue
+        ref_command.Parameters(3).Value = keyvalue1
+        ref_command.Parameters(4).Value = 2
+        ref_command.Parameters(5).Value = Globals.Mitarbeiternr
+        ref_command.CommandType = CommandType.StoredProcedure
+        ref_command.Connection = ref_connect
         Try
             ref_connect.ConnectionString = Globals.sConnectionString
             ref_connect.Open()
-            ref_Adapter.SelectCommand = ref_create
+            ref_Adapter.SelectCommand = ref_command
             ref_Adapter.Fill(ref_DS)
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -301,7 +301,7 @@ Public Sub Dispose()
             ref_connect.Close()
             ref_Adapter.Dispose()
             ref_DS.Dispose()
-            ref_create.Dispose()
+            ref_command.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -309,29 +309,29 @@ Public Sub Dispose()
     ''' Objektnr3. The return value is always 0, and errors only show a message box.
     ''' </summary>
     Public Function Set_Verwaltung_Durch(Keyvalue As Integer, keyvalue1 As Integer) As Integer
-        Dim ref_create As New SqlClient.SqlCommand
+        Dim ref_command As New SqlClient.SqlCommand
         Dim ref_connect As New SqlClient.SqlConnection
         Dim ref_Adapter As New SqlClient.SqlDataAdapter("", ref_connect)
         Dim ref_DS As New DataSet
-        ref_create.CommandText = "sp_getset_verwaltung_durch"
-        ref_create.Parameters.Add("@Objekt", SqlDbType.VarChar, 255)
-        ref_create.Parameters.Add("@Objektnr", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Objektnr2", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Objektnr3", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Fnkt", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Mitarbeiternr", SqlDbType.Int, 4)
-        ref_create.Parameters(0).Value = "Server"
-        ref_create.Parameters(1).Value = iServerNr.Value
-        ref_create.Parameters(2).Value = Keyvalue
-        ref_create.Parameters(3).Value = keyvalue1
-        ref_create.Parameters(4).Value = 2
-        ref_create.Parameters(5).Value = Globals.Mitarbeiternr
-        ref_create.CommandType = CommandType.StoredProcedure
-        ref_create.Connection = ref_connect
+        ref_command.CommandText = "sp_getset_verwaltung_durch"
+        ref_command.Parameters.Add("@Objekt", SqlDbType.VarChar, 255)
+        ref_command.Parameters.Add("@Objektnr", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Objektnr2", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Objektnr3", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Fnkt", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Mitarbeiternr", SqlDbType.Int, 4)
+        ref_command.Parameters(0).Value = "Server"
+        ref_command.Parameters(1).Value = iServerNr.Value
+        ref_command.Parameters(2).Value = Keyvalue
+        ref_command.Parameters(3).Value = keyvalue1
+        ref_command.Parameters(4).Value = 2
+        ref_command.Parameters(5).Value = Globals.Mitarbeiternr
+        ref_command.CommandType = CommandType.StoredProcedure
+        ref_command.Connection = ref_connect
         Try
             ref_connect.ConnectionString = Globals.sConnectionString
             ref_connect.Open()
-            ref_Adapter.SelectCommand = ref_create
+            ref_Adapter.SelectCommand = ref_command
             ref_Adapter.Fill(ref_DS)
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -339,7 +339,7 @@ Public Sub Dispose()
             ref_connect.Close()
             ref_Adapter.Dispose()
             ref_DS.Dispose()
-            ref_create.Dispose()
+            ref_command.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -347,29 +347,29 @@ Public Sub Dispose()
     ''' On an error a message box is shown and 0 is returned.
     ''' </summary>
     Public Function Get_Dateneigentuemer() As Integer
-        Dim ref_create As New SqlClient.SqlCommand
+        Dim ref_command As New SqlClient.SqlCommand
         Dim ref_connect As New SqlClient.SqlConnection
         Dim ref_Adapter As New SqlClient.SqlDataAdapter("", ref_connect)
         Dim ref_DS As New DataSet
-        ref_create.CommandText = "sp_getset_Dateneigentuemer"
-        ref_create.Parameters.Add("@Objekt", SqlDbType.VarChar, 255)
-        ref_create.Parameters.Add("@Objektnr", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Objektnr2", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Objektnr3", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Fnkt", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Mitarbeiternr", SqlDbType.Int, 4)
-        ref_create.Parameters(0).Value = "Server"
-        ref_create.Parameters(1).Value = iServerNr.Value
-        ref_create.Parameters(2).Value = 0
-        ref_create.Parameters(3).Value = 0
-        ref_create.Parameters(4).Value = 1
-        ref_create.Parameters(5).Value = Globals.Mitarbeiternr
-        ref_create.CommandType = CommandType.StoredProcedure
-        ref_create.Connection = ref_connect
+        ref_command.CommandText = "sp_getset_Dateneigentuemer"
+        ref_command.Parameters.Add("@Objekt", SqlDbType.VarChar, 255)
+        ref_command.Parameters.Add("@Objektnr", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Objektnr2", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Objektnr3", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Fnkt", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Mitarbeiternr", SqlDbType.Int, 4)
+        ref_command.Parameters(0).Value = "Server"
+        ref_command.Parameters(1).Value = iServerNr.Value
+        ref_command.Parameters(2).Value = 0
+        ref_command.Parameters(3).Value = 0
+        ref_command.Parameters(4).Value = 1
+        ref_command.Parameters(5).Value = Globals.Mitarbeiternr
+        ref_command.CommandType = CommandType.StoredProcedure
+        ref_command.Connection = ref_connect
         Try
             ref_connect.ConnectionString = Globals.sConnectionString
             ref_connect.Open()
-            ref_Adapter.SelectCommand = ref_create
+            ref_Adapter.SelectCommand = ref_command
             ref_Adapter.Fill(ref_DS)
             If ref_DS.Tables(0).Rows.Count > 0 Then
                 Get_Dateneigentuemer = CType(ref_DS.Tables(0).Rows(0).Item(0), Long)
@@ -382,7 +382,7 @@ Public Sub Dispose()
             ref_connect.Close()
             ref_Adapter.Dispose()
             ref_DS.Dispose()
-            ref_create.Dispose()
+            ref_command.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -390,29 +390,29 @@ Public Sub Dispose()
     ''' result is discarded, and errors only show a message box.
     ''' </summary>
     Public Function Set_Dateneigentuemer(Keyvalue As Integer, keyvalue1 As Integer) As Integer
-        Dim ref_create As New SqlClient.SqlCommand
+        Dim ref_command As New SqlClient.SqlCommand
         Dim ref_connect As New SqlClient.SqlConnection
         Dim ref_Adapter As New SqlClient.SqlDataAdapter("", ref_connect)
         Dim ref_DS As New DataSet
-        ref_create.CommandText = "sp_getset_Dateneigentuemer"
-        ref_create.Parameters.Add("@Objekt", SqlDbType.VarChar, 255)
-        ref_create.Parameters.Add("@Objektnr", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Objektnr2", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Objektnr3", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Fnkt", SqlDbType.Int, 4)
-        ref_create.Parameters.Add("@Mitarbeiternr", SqlDbType.Int, 4)
-        ref_create.Parameters(0).Value = "Server"
-        ref_create.Parameters(1).Value = iServerNr.Value
-        ref_create.Parameters(2).Value = Keyvalue
-        ref_create.Parameters(3).Value = keyvalue1
-        ref_create.Parameters(4).Value = 2
-        ref_create.Parameters(5).Value = Globals.Mitarbeiternr
-        ref_create.CommandType = CommandType.StoredProcedure
-        ref_create.Connection = ref_connect
+        ref_command.CommandText = "sp_getset_Dateneigentuemer"
+        ref_command.Parameters.Add("@Objekt", SqlDbType.VarChar, 255)
+        ref_command.Parameters.Add("@Objektnr", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Objektnr2", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Objektnr3", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Fnkt", SqlDbType.Int, 4)
+        ref_command.Parameters.Add("@Mitarbeiternr", SqlDbType.Int, 4)
+        ref_command.Parameters(0).Value = "Server"
+        ref_command.Parameters(1).Value = iServerNr.Value
+        ref_command.Parameters(2).Value = Keyvalue
+        ref_command.Parameters(3).Value = keyvalue1
+        ref_command.Parameters(4).Value = 2
+        ref_command.Parameters(5).Value = Globals.Mitarbeiternr
+        ref_command.CommandType = CommandType.StoredProcedure
+        ref_command.Connection = ref_connect
         Try
             ref_connect.ConnectionString = Globals.sConnectionString
             ref_connect.Open()
-            ref_Adapter.SelectCommand = ref_create
+            ref_Adapter.SelectCommand = ref_command
             ref_Adapter.Fill(ref_DS)
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -420,7 +420,7 @@ Public Sub Dispose()
             ref_connect.Close()
             ref_Adapter.Dispose()
             ref_DS.Dispose()
-            ref_create.Dispose()
+            ref_command.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -428,21 +428,21 @@ Public Sub Dispose()
     ''' shows a message box and returns Nothing, so callers must check for Nothing.
     ''' </summary>
     Public Function Get_ParentValues(parentid As Integer) As DataTable
-        Dim ref_create As New SqlClient.SqlCommand
+        Dim ref_command As New SqlClient.SqlCommand
         Dim ref_connect As New SqlClient.SqlConnection
         Dim ref_Adapter As New SqlClient.SqlDataAdapter("", ref_connect)
         Dim ref_DS As New DataSet
-        ref_create.CommandText = "sp_get_Parentvalues"
-        ref_create.Parameters.Add("@Objekt", SqlDbType.VarChar, 255)
-        ref_create.Parameters.Add("@parentid", SqlDbType.Int, 4)
-        ref_create.Parameters(0).Value = "Server"
-        ref_create.Parameters(1).Value = parentid
-        ref_create.CommandType = CommandType.StoredProcedure
-        ref_create.Connection = ref_connect
+        ref_command.CommandText = "sp_get_Parentvalues"
+        ref_command.Parameters.Add("@Objekt", SqlDbType.VarChar, 255)
+        ref_command.Parameters.Add("@parentid", SqlDbType.Int, 4)
+        ref_command.Parameters(0).Value = "Server"
+        ref_command.Parameters(1).Value = parentid
+        ref_command.CommandType = CommandType.StoredProcedure
+        ref_command.Connection = ref_connect
         Try
             ref_connect.ConnectionString = Globals.sConnectionString
             ref_connect.Open()
-            ref_Adapter.SelectCommand = ref_create
+            ref_Adapter.SelectCommand = ref_command
             ref_Adapter.Fill(ref_DS)
             Return ref_DS.Tables(0)
         Catch ex As Exception
@@ -451,7 +451,7 @@ Public Sub Dispose()
             ref_connect.Close()
             ref_Adapter.Dispose()
             ref_DS.Dispose()
-            ref_create.Dispose()
+            ref_command.Dispose()
         End Try
     End Function
 End Class

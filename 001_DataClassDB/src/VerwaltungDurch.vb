@@ -18,17 +18,17 @@ Public Class VerwaltungDurch
     ''' An unknown editor number comes back in braces, e.g. 7 gives "{7}".
     ''' </summary>
     Public Function Get_Mutierer(ByVal nr As Integer) As String
-        Dim dummy As New _DataClass.DB.clsMitarbeiter()
+        Dim mitarbeiter As New _DataClass.DB.clsMitarbeiter()
         Dim table As New DataTable
-        dummy.cpMainConnectionProvider = conn
-        dummy.iMitarbeiternr = nr
-        table = dummy.SelectOne
+        mitarbeiter.cpMainConnectionProvider = conn
+        mitarbeiter.iMitarbeiternr = nr
+        table = mitarbeiter.SelectOne
         If table.Rows.Count = 0 Then
             Get_Mutierer = "{" & nr.ToString & "}"
         Else
-            Get_Mutierer = dummy.sName.ToString & " " & dummy.sVorname.ToString & ", " & dummy.sTgnummer.ToString
+            Get_Mutierer = mitarbeiter.sName.ToString & " " & mitarbeiter.sVorname.ToString & ", " & mitarbeiter.sTgnummer.ToString
         End If
-        dummy.Dispose()
+        mitarbeiter.Dispose()
         table.Dispose()
     End Function
     Public Property MutiererText() As String

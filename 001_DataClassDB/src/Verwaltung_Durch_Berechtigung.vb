@@ -27,18 +27,18 @@ Public Class Verwaltung_Durch_Berechtigung : Inherits DB.clsVerwaltung_Durch_Ber
     End Sub
 
     Public Function Get_Mutierer(nr As Integer) As String
-        Dim DB As New DB.clsMitarbeiter
-        Dim ds As New DataTable
-        DB.cpMainConnectionProvider = Globals.conn
-        DB.iMitarbeiternr = nr
-        ds = DB.SelectOne
-        If ds.Rows.Count = 0 Then
+        Dim mitarbeiter As New DB.clsMitarbeiter
+        Dim tbl As New DataTable
+        mitarbeiter.cpMainConnectionProvider = Globals.conn
+        mitarbeiter.iMitarbeiternr = nr
+        tbl = mitarbeiter.SelectOne
+        If tbl.Rows.Count = 0 Then
             Get_Mutierer = "{" & nr.ToString & "}"
         Else
-            Get_Mutierer = CType(DB.sName.ToString & " " & DB.sVorname.ToString & ", " & DB.sTgnummer.ToString, String)
+            Get_Mutierer = CType(mitarbeiter.sName.ToString & " " & mitarbeiter.sVorname.ToString & ", " & mitarbeiter.sTgnummer.ToString, String)
         End If
-        DB.Dispose()
-        ds.Dispose()
+        mitarbeiter.Dispose()
+        tbl.Dispose()
     End Function
     Public Function Get_Data(Nr As Integer)
         cpMainConnectionProvider = Globals.conn

@@ -40,18 +40,18 @@ Public Class Verwaltung_Mit_Plattform
     ''' </summary>
     Public Function Get_Mutierer(nr As Integer) As String
         Dim mitarbeiter As New DB.clsMitarbeiter
-        Dim mda As New DataTable
+        Dim tbl As New DataTable
         mitarbeiter.cpMainConnectionProvider = conn
         mitarbeiter.iMitarbeiternr = New SqlTypes.SqlInt32(nr)
-        mda = mitarbeiter.SelectOne
-        If mda.Rows.Count = 0 Then
+        tbl = mitarbeiter.SelectOne
+        If tbl.Rows.Count = 0 Then
             Get_Mutierer = "{" & nr.ToString & "}"
         Else
             Get_Mutierer = mitarbeiter.sName.ToString & " " & mitarbeiter.sVorname.ToString & ", " & mitarbeiter.sTgnummer.ToString
         End If
 
         mitarbeiter.Dispose()
-        mda.Dispose()
+        tbl.Dispose()
     End Function
 
     ''' <summary>

@@ -16,21 +16,21 @@ Public Class clsBeziehungen
 
 
     Public Function Get_Beziehungen(ByVal Type As String, ByVal keyvalue As Integer, Optional typ As Integer = 0) As DataTable
-        Dim m_ocmdInsert As New SqlCommand
+        Dim cmdToExecute As New SqlCommand
         cpMainConnectionProvider = conn
-        m_ocmdInsert.CommandText = Type
-        m_ocmdInsert.CommandType = CommandType.StoredProcedure
+        cmdToExecute.CommandText = Type
+        cmdToExecute.CommandType = CommandType.StoredProcedure
 
 
 
-        Dim m_daDataAdapter As New DataTable
-        Dim oda As SqlDataAdapter = New SqlDataAdapter(m_ocmdInsert)
-        m_ocmdInsert.Connection = m_scoMainConnection
+        Dim resultTable As New DataTable
+        Dim oda As SqlDataAdapter = New SqlDataAdapter(cmdToExecute)
+        cmdToExecute.Connection = m_scoMainConnection
 
         Try
 
-            m_ocmdInsert.Parameters.Add(New SqlClient.SqlParameter("@KeyValue", SqlDbType.Int, 4, ParameterDirection.Input, True, CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, keyvalue))
-            m_ocmdInsert.Parameters.Add(New SqlClient.SqlParameter("@typ", SqlDbType.Int, 4, ParameterDirection.Input, True, CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, typ))
+            cmdToExecute.Parameters.Add(New SqlClient.SqlParameter("@KeyValue", SqlDbType.Int, 4, ParameterDirection.Input, True, CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, keyvalue))
+            cmdToExecute.Parameters.Add(New SqlClient.SqlParameter("@typ", SqlDbType.Int, 4, ParameterDirection.Input, True, CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, typ))
             ' A connection created here is opened and closed here. A shared one is left open, but
             ' the command must join its pending transaction, since ADO.NET rejects a command
             ' without it on such a connection.
@@ -40,13 +40,13 @@ Public Class clsBeziehungen
             Else
                 ' Falls eine Transaction offen ist diese Dem Command bekanntgeben.
                 If m_cpMainConnectionProvider.bIsTransactionPending Then
-                    m_ocmdInsert.Transaction = m_cpMainConnectionProvider.stCurrentTransaction
+                    cmdToExecute.Transaction = m_cpMainConnectionProvider.stCurrentTransaction
                 End If
             End If
 
-            oda.Fill(m_daDataAdapter)
+            oda.Fill(resultTable)
 
-            Return m_daDataAdapter
+            Return resultTable
         Catch oEx As System.Exception
 
             ' The procedure name goes into the message so the failing call can be told apart.
@@ -57,7 +57,7 @@ Public Class clsBeziehungen
             If m_bMainConnectionIsCreatedLocal Then m_scoMainConnection.Close()
 
             ' Command freigeben.
-            m_ocmdInsert.Dispose()
+            cmdToExecute.Dispose()
             oda.Dispose()
         End Try
 

@@ -37,34 +37,34 @@ Public Class clsFunktionStelle_Plattform
     Public Overrides Function Insert() As Boolean
 
         ' create the command to run the stored procedure
-        Dim sqlUpdateCommand As New SqlCommand
+        Dim sqlInsertCommand As New SqlCommand
         ' define command text
-        sqlUpdateCommand.CommandText = "dbo.[pr_FunktionStelle_Plattform_Insert]"
+        sqlInsertCommand.CommandText = "dbo.[pr_FunktionStelle_Plattform_Insert]"
         ' define type of command
-        sqlUpdateCommand.CommandType = CommandType.StoredProcedure
-        sqlUpdateCommand.Connection = m_scoMainConnection
+        sqlInsertCommand.CommandType = CommandType.StoredProcedure
+        sqlInsertCommand.Connection = m_scoMainConnection
 
 
         Try
 
             ' ----- Build Parameter List -----
 
-            sqlUpdateCommand.Parameters.Add(New SqlParameter("@iFunktionStelleNr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iFunktionStelleNr))
-            sqlUpdateCommand.Parameters.Add(New SqlParameter("@iPlattformNr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iPlattformNr))
+            sqlInsertCommand.Parameters.Add(New SqlParameter("@iFunktionStelleNr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iFunktionStelleNr))
+            sqlInsertCommand.Parameters.Add(New SqlParameter("@iPlattformNr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iPlattformNr))
             ' With Size 255, a longer description is cut to 255 characters before it is sent,
             ' without an error.
-            sqlUpdateCommand.Parameters.Add(New SqlParameter("@sBeschreibung", SqlDbType.VarChar, 255, ParameterDirection.Input, True, 0, 0, "", DataRowVersion.Proposed, m_sBeschreibung))
-            sqlUpdateCommand.Parameters.Add(New SqlParameter("@iSequenz", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iSequenz))
-            sqlUpdateCommand.Parameters.Add(New SqlParameter("@bAktiv", SqlDbType.Bit, 1, ParameterDirection.Input, True, 0, 0, "", DataRowVersion.Proposed, m_bAktiv))
-            sqlUpdateCommand.Parameters.Add(New SqlParameter("@daErstellt_am", SqlDbType.DateTime, 8, ParameterDirection.Input, True, 0, 0, "", DataRowVersion.Proposed, m_daErstellt_am))
-            sqlUpdateCommand.Parameters.Add(New SqlParameter("@daMutiert_am", SqlDbType.DateTime, 8, ParameterDirection.Input, True, 0, 0, "", DataRowVersion.Proposed, m_daMutiert_am))
-            sqlUpdateCommand.Parameters.Add(New SqlParameter("@iMutierer", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iMutierer))
-            sqlUpdateCommand.Parameters.Add(New SqlParameter("@iBeziehungstypnr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iBeziehungstypnr))
+            sqlInsertCommand.Parameters.Add(New SqlParameter("@sBeschreibung", SqlDbType.VarChar, 255, ParameterDirection.Input, True, 0, 0, "", DataRowVersion.Proposed, m_sBeschreibung))
+            sqlInsertCommand.Parameters.Add(New SqlParameter("@iSequenz", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iSequenz))
+            sqlInsertCommand.Parameters.Add(New SqlParameter("@bAktiv", SqlDbType.Bit, 1, ParameterDirection.Input, True, 0, 0, "", DataRowVersion.Proposed, m_bAktiv))
+            sqlInsertCommand.Parameters.Add(New SqlParameter("@daErstellt_am", SqlDbType.DateTime, 8, ParameterDirection.Input, True, 0, 0, "", DataRowVersion.Proposed, m_daErstellt_am))
+            sqlInsertCommand.Parameters.Add(New SqlParameter("@daMutiert_am", SqlDbType.DateTime, 8, ParameterDirection.Input, True, 0, 0, "", DataRowVersion.Proposed, m_daMutiert_am))
+            sqlInsertCommand.Parameters.Add(New SqlParameter("@iMutierer", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iMutierer))
+            sqlInsertCommand.Parameters.Add(New SqlParameter("@iBeziehungstypnr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iBeziehungstypnr))
 
             ' The member is passed only to fill the parameter slot. As an Output parameter its
             ' value is not sent, so Insert never chooses the key.
-            sqlUpdateCommand.Parameters.Add(New SqlParameter("@iFunktionStelle_PlattformNr", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, m_iFunktionStelle_PlattformNr))
-            sqlUpdateCommand.Parameters.Add(New SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, m_iErrorCode))
+            sqlInsertCommand.Parameters.Add(New SqlParameter("@iFunktionStelle_PlattformNr", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, m_iFunktionStelle_PlattformNr))
+            sqlInsertCommand.Parameters.Add(New SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, m_iErrorCode))
 
             ' ----| Connection |-------------------------------
             If (m_bMainConnectionIsCreatedLocal) Then
@@ -74,20 +74,20 @@ Public Class clsFunktionStelle_Plattform
                     ' A command on a connection with a pending local transaction must be given
                     ' that transaction, or SqlClient refuses to run it. This holds in every
                     ' method, so keep this branch whenever a new command is added.
-                    sqlUpdateCommand.Transaction = m_cpMainConnectionProvider.stCurrentTransaction
+                    sqlInsertCommand.Transaction = m_cpMainConnectionProvider.stCurrentTransaction
                 End If
             End If
 
 
             ' The row count is stored but not used to judge success; only the error code decides.
-            m_iRowsAffected = sqlUpdateCommand.ExecuteNonQuery()
+            m_iRowsAffected = sqlInsertCommand.ExecuteNonQuery()
 
             ' The new key is written straight to the field, bypassing the property's Null check. A
             ' following Update or Delete on this object then targets the new row.
-            m_iFunktionStelle_PlattformNr = New SqlInt32(CType(sqlUpdateCommand.Parameters("@iFunktionStelle_PlattformNr").Value, SqlInt32))
+            m_iFunktionStelle_PlattformNr = New SqlInt32(CType(sqlInsertCommand.Parameters("@iFunktionStelle_PlattformNr").Value, SqlInt32))
             ' The error code is read after the procedure ends, because output values arrive only
             ' then.
-            m_iErrorCode = New SqlInt32(CType(sqlUpdateCommand.Parameters("@iErrorCode").Value, SqlInt32))
+            m_iErrorCode = New SqlInt32(CType(sqlInsertCommand.Parameters("@iErrorCode").Value, SqlInt32))
             If (Not (m_iErrorCode.Equals(New SqlInt32(0)))) Then
                 ' This exception is thrown inside the Try, so the Catch below wraps it. The caller
                 ' sees the generic message, and the procedure's error code is only in
@@ -113,7 +113,7 @@ Public Class clsFunktionStelle_Plattform
             If (m_bMainConnectionIsCreatedLocal) Then
                 m_scoMainConnection.Close()
             End If
-            sqlUpdateCommand.Dispose()
+            sqlInsertCommand.Dispose()
 
         End Try
 
@@ -190,32 +190,32 @@ Public Class clsFunktionStelle_Plattform
     Public Overrides Function Delete() As Boolean
 
         ' create the command to run the stored procedure
-        Dim sqlUpdateCommand As New SqlCommand
+        Dim sqlDeleteCommand As New SqlCommand
         ' define command text
-        sqlUpdateCommand.CommandText = "dbo.[pr_FunktionStelle_Plattform_Delete]"
+        sqlDeleteCommand.CommandText = "dbo.[pr_FunktionStelle_Plattform_Delete]"
         ' define type of command
-        sqlUpdateCommand.CommandType = CommandType.StoredProcedure
-        sqlUpdateCommand.Connection = m_scoMainConnection
+        sqlDeleteCommand.CommandType = CommandType.StoredProcedure
+        sqlDeleteCommand.Connection = m_scoMainConnection
 
         Try
 
             ' ----- Build Parameter List -----
 
-            sqlUpdateCommand.Parameters.Add(New SqlParameter("@iFunktionStelle_PlattformNr", SqlDbType.Int, 4, ParameterDirection.Input, False, 10, 0, "", DataRowVersion.Proposed, m_iFunktionStelle_PlattformNr))
-            sqlUpdateCommand.Parameters.Add(New SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, m_iErrorCode))
+            sqlDeleteCommand.Parameters.Add(New SqlParameter("@iFunktionStelle_PlattformNr", SqlDbType.Int, 4, ParameterDirection.Input, False, 10, 0, "", DataRowVersion.Proposed, m_iFunktionStelle_PlattformNr))
+            sqlDeleteCommand.Parameters.Add(New SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, m_iErrorCode))
 
             ' ----| Connection |-------------------------------
             If (m_bMainConnectionIsCreatedLocal) Then
                 m_scoMainConnection.Open()
             Else
                 If (m_cpMainConnectionProvider.bIsTransactionPending) Then
-                    sqlUpdateCommand.Transaction = m_cpMainConnectionProvider.stCurrentTransaction
+                    sqlDeleteCommand.Transaction = m_cpMainConnectionProvider.stCurrentTransaction
                 End If
             End If
 
-            m_iRowsAffected = sqlUpdateCommand.ExecuteNonQuery()
+            m_iRowsAffected = sqlDeleteCommand.ExecuteNonQuery()
 
-            m_iErrorCode = New SqlInt32(CType(sqlUpdateCommand.Parameters("@iErrorCode").Value, SqlInt32))
+            m_iErrorCode = New SqlInt32(CType(sqlDeleteCommand.Parameters("@iErrorCode").Value, SqlInt32))
             If (Not (m_iErrorCode.Equals(New SqlInt32(0)))) Then
                 Throw New System.Exception("Stored Procedure 'pr_FunktionStelle_Plattform_Delete' " & _
                                            "reported the ErrorCode: " & _
@@ -232,7 +232,7 @@ Public Class clsFunktionStelle_Plattform
             If (m_bMainConnectionIsCreatedLocal) Then
                 m_scoMainConnection.Close()
             End If
-            sqlUpdateCommand.Dispose()
+            sqlDeleteCommand.Dispose()
         End Try
 
     End Function

@@ -310,26 +310,26 @@ Public Class clsFunktionstelle_Berechtigung : Inherits clsDBInteractionBase
 	Public Overrides Function SelectAll() As DataTable
 
 		' Returns all rows; no data field of this object is changed, only m_iErrorCode.
-		Dim scmSelectOne As New SqlCommand
-		Dim sdaSelectOne As New SqlDataAdapter(scmSelectOne)
+		Dim scmSelectAll As New SqlCommand
+		Dim sdaSelectAll As New SqlDataAdapter(scmSelectAll)
 		Dim dtbTemp As New DataTable("Funktionstelle_Berechtigung")
 		
-		scmSelectOne.CommandText = "dbo.[pr_Funktionstelle_Berechtigung_SelectAll]"
-		scmSelectOne.CommandType = CommandType.StoredProcedure
-		scmSelectOne.Connection = m_scoMainConnection
+		scmSelectAll.CommandText = "dbo.[pr_Funktionstelle_Berechtigung_SelectAll]"
+		scmSelectAll.CommandType = CommandType.StoredProcedure
+		scmSelectAll.Connection = m_scoMainConnection
 		
 		Try
-			scmSelectOne.Parameters.Add(New SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, m_iErrorCode))
+			scmSelectAll.Parameters.Add(New SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, m_iErrorCode))
 			
 			If m_bMainConnectionIsCreatedLocal Then			
 				m_scoMainConnection.Open
 			Else
-				If m_cpMainConnectionProvider.bIsTransactionPending Then scmSelectOne.Transaction = m_cpMainConnectionProvider.stCurrentTransaction
+				If m_cpMainConnectionProvider.bIsTransactionPending Then scmSelectAll.Transaction = m_cpMainConnectionProvider.stCurrentTransaction
 			End If
 
-			sdaSelectOne.Fill(dtbTemp)
+			sdaSelectAll.Fill(dtbTemp)
 			
-			m_iErrorCode = New SqlTypes.SqlInt32(CInt(CType(scmSelectOne.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32)))
+			m_iErrorCode = New SqlTypes.SqlInt32(CInt(CType(scmSelectAll.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32)))
 			
 			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then
 				Throw New Exception("Stored Procedure 'pr_Funktionstelle_Berechtigung_SelectAll' reported the ErrorCode: " & m_iErrorCode.toString)
@@ -341,8 +341,8 @@ Public Class clsFunktionstelle_Berechtigung : Inherits clsDBInteractionBase
 			Throw New Exception("clsFunktionstelle_Berechtigung::SelectAll::Error occured.", ex)
 		Finally
 			If m_bMainConnectionIsCreatedLocal Then m_scoMainConnection.Close
-			scmSelectOne.Dispose
-			sdaSelectOne.Dispose
+			scmSelectAll.Dispose
+			sdaSelectAll.Dispose
 		End Try
 
 	End Function

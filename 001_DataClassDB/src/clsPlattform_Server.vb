@@ -32,7 +32,6 @@ Public Class clsPlattform_Server
         ' Sends every field except the key to the insert procedure, then stores the key the
         ' procedure generated. Null fields are sent as database NULL.
         Dim acmdMyCommand As SqlClient.SqlCommand
-        Dim acpConnection As clsConnectionProvider
 
         acmdMyCommand = New SqlClient.SqlCommand()
         acmdMyCommand.CommandText = "dbo.[pr_Plattform_Server_Insert]"
@@ -115,7 +114,6 @@ Public Class clsPlattform_Server
         ' Writes all fields of the record identified by the key; Null fields overwrite stored
         ' values with NULL.
         Dim acmdMyCommand As SqlClient.SqlCommand
-        Dim acpConnection As clsConnectionProvider
 
         acmdMyCommand = New SqlClient.SqlCommand()
         acmdMyCommand.CommandText = "dbo.[pr_Plattform_Server_Update]"
@@ -181,7 +179,6 @@ Public Class clsPlattform_Server
         ' Deletes the record identified by the current key. The fields keep their values
         ' afterwards.
         Dim acmdMyCommand As SqlClient.SqlCommand
-        Dim acpConnection As clsConnectionProvider
 
         acmdMyCommand = New SqlClient.SqlCommand()
         acmdMyCommand.CommandText = "dbo.[pr_Plattform_Server_Delete]"
@@ -237,7 +234,6 @@ Public Class clsPlattform_Server
         Dim acmdMyCommand As SqlClient.SqlCommand
         Dim adtMyDataTable As DataTable
         Dim adapMyDataAdapter As SqlClient.SqlDataAdapter
-        Dim acpConnection As clsConnectionProvider
 
 
         acmdMyCommand = New SqlClient.SqlCommand()
@@ -371,7 +367,6 @@ Public Class clsPlattform_Server
         Dim acmdMyCommand As SqlClient.SqlCommand
         Dim adtMyDataTable As DataTable
         Dim adapMyDataAdapter As SqlClient.SqlDataAdapter
-        Dim acpConnection As clsConnectionProvider
 
 
         acmdMyCommand = New SqlClient.SqlCommand()

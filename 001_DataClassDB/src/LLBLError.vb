@@ -1,5 +1,6 @@
 ''' <summary>
-''' Only member: AllOk, value 0, also this enum's default value.
+''' Codes the stored procedures report in @iErrorCode. AllOk, 0, means success; the table classes
+''' throw on any other code.
 ''' </summary>
 Public Enum LLBLError
     AllOk = 0

@@ -191,7 +191,7 @@ Public Class clsBerechtigung_Plattform
             ' Any code other than 0 counts as failure. The exception comes after the procedure
             ' has already run, and nothing here undoes its work; inside a pending transaction
             ' that choice is left to the provider.
-            If m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(0)) = False Then
+            If m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(LLBLError.AllOk)) = False Then
                 Throw New Exception("Stored Procedure 'pr_Berechtigung_Plattform_Insert' reported the ErrorCode: " & m_iErrorCode.ToString())
             End If
 
@@ -362,7 +362,7 @@ Public Class clsBerechtigung_Plattform
 
             m_iErrorCode = New System.Data.SqlTypes.SqlInt32(CType(cmdToExecute.Parameters("@iErrorCode").Value, System.Data.SqlTypes.SqlInt32))
 
-            If m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(0)) = False Then
+            If m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(LLBLError.AllOk)) = False Then
                 Throw New Exception("Stored Procedure 'pr_Berechtigung_Plattform_Update' reported the ErrorCode: " & m_iErrorCode.ToString())
             End If
 
@@ -428,7 +428,7 @@ Public Class clsBerechtigung_Plattform
 
             m_iErrorCode = New System.Data.SqlTypes.SqlInt32(CType(cmdToExecute.Parameters("@iErrorCode").Value, System.Data.SqlTypes.SqlInt32))
 
-            If m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(0)) = False Then
+            If m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(LLBLError.AllOk)) = False Then
                 Throw New Exception("Stored Procedure 'pr_Berechtigung_Plattform_Delete' reported the ErrorCode: " & m_iErrorCode.ToString())
             End If
 
@@ -501,7 +501,7 @@ Public Class clsBerechtigung_Plattform
             ' here and not earlier.
             m_iErrorCode = New System.Data.SqlTypes.SqlInt32(CType(cmdToExecute.Parameters("@iErrorCode").Value, System.Data.SqlTypes.SqlInt32))
 
-            If m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(0)) = False Then
+            If m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(LLBLError.AllOk)) = False Then
                 Throw New Exception("Stored Procedure 'pr_Berechtigung_Plattform_SelectOne' reported the ErrorCode: " & m_iErrorCode.ToString())
             End If
 
@@ -629,7 +629,7 @@ Public Class clsBerechtigung_Plattform
 
             m_iErrorCode = New System.Data.SqlTypes.SqlInt32(CType(cmdToExecute.Parameters("@iErrorCode").Value, System.Data.SqlTypes.SqlInt32))
 
-            If m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(0)) = False Then
+            If m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(LLBLError.AllOk)) = False Then
                 Throw New Exception("Stored Procedure 'pr_Berechtigung_Plattform_SelectAll' reported the ErrorCode: " & m_iErrorCode.ToString())
             End If
 

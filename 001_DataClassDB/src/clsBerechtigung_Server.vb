@@ -75,7 +75,7 @@ Public Class clsBerechtigung_Server
 
 			' Any non-zero code is raised, even when the procedure wrote rows. By then the key and
 			' the code are already stored in the instance.
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Berechtigung_Server_Insert' reported the ErrorCode: " & m_iErrorCode.ToString)
 			End If
 
@@ -146,7 +146,7 @@ Public Class clsBerechtigung_Server
 
 			m_iErrorCode = New SqlInt32(CType(scmCommand.Parameters("@iErrorCode").Value, SqlInt32))
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Berechtigung_Server_Update' reported the ErrorCode: " & m_iErrorCode.ToString)
 			End If
 
@@ -203,7 +203,7 @@ Public Class clsBerechtigung_Server
 
 			m_iErrorCode = New SqlInt32(CType(scmCommand.Parameters("@iErrorCode").Value, SqlInt32))
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Berechtigung_Server_Delete' reported the ErrorCode: " & m_iErrorCode.ToString)
 			End If
 
@@ -263,7 +263,7 @@ Public Class clsBerechtigung_Server
 			' Fill has closed its reader. So the error code can be read here and not earlier.
 			m_iErrorCode = New SqlInt32(CType(scmCommand.Parameters("@iErrorCode").Value, SqlInt32))
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Berechtigung_Server_SelectOne' reported the ErrorCode: " & m_iErrorCode.ToString)
 			End If
 
@@ -378,7 +378,7 @@ Public Class clsBerechtigung_Server
 
 			m_iErrorCode = New SqlInt32(CType(scmCommand.Parameters("@iErrorCode").Value, SqlInt32))
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Berechtigung_Server_SelectAll' reported the ErrorCode: " & m_iErrorCode.ToString)
 			End If
 

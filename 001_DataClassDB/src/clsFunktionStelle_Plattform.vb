@@ -88,7 +88,7 @@ Public Class clsFunktionStelle_Plattform
             ' The error code is read after the procedure ends, because output values arrive only
             ' then.
             m_iErrorCode = New SqlInt32(CType(sqlInsertCommand.Parameters("@iErrorCode").Value, SqlInt32))
-            If (Not (m_iErrorCode.Equals(New SqlInt32(0)))) Then
+            If (Not (m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)))) Then
                 ' This exception is thrown inside the Try, so the Catch below wraps it. The caller
                 ' sees the generic message, and the procedure's error code is only in
                 ' InnerException.
@@ -162,7 +162,7 @@ Public Class clsFunktionStelle_Plattform
             m_iRowsAffected = sqlUpdateCommand.ExecuteNonQuery()
 
             m_iErrorCode = New SqlInt32(CType(sqlUpdateCommand.Parameters("@iErrorCode").Value, SqlInt32))
-            If (Not (m_iErrorCode.Equals(New SqlInt32(0)))) Then
+            If (Not (m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)))) Then
                 Throw New System.Exception("Stored Procedure 'pr_FunktionStelle_Plattform_Update' " & _
                                            "reported the ErrorCode: " & _
                                            m_iErrorCode.ToString())
@@ -216,7 +216,7 @@ Public Class clsFunktionStelle_Plattform
             m_iRowsAffected = sqlDeleteCommand.ExecuteNonQuery()
 
             m_iErrorCode = New SqlInt32(CType(sqlDeleteCommand.Parameters("@iErrorCode").Value, SqlInt32))
-            If (Not (m_iErrorCode.Equals(New SqlInt32(0)))) Then
+            If (Not (m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)))) Then
                 Throw New System.Exception("Stored Procedure 'pr_FunktionStelle_Plattform_Delete' " & _
                                            "reported the ErrorCode: " & _
                                            m_iErrorCode.ToString())
@@ -278,7 +278,7 @@ Public Class clsFunktionStelle_Plattform
             ' Output parameters are filled only after the result set has been fully read. Fill
             ' reads it completely, so the error code must be read after Fill, never before.
             m_iErrorCode = New SqlInt32(CType(sqlSelectCommand.Parameters("@iErrorCode").Value, SqlInt32))
-            If (Not (m_iErrorCode.Equals(New SqlInt32(0)))) Then
+            If (Not (m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)))) Then
                 Throw New System.Exception("Stored Procedure 'pr_FunktionStelle_Plattform_SelectOne' " & _
                                            "reported the ErrorCode: " & _
                                            m_iErrorCode.ToString())
@@ -394,7 +394,7 @@ Public Class clsFunktionStelle_Plattform
             sdaData.Fill(tblData)
 
             m_iErrorCode = New SqlInt32(CType(sqlSelectCommand.Parameters("@iErrorCode").Value, SqlInt32))
-            If (Not (m_iErrorCode.Equals(New SqlInt32(0)))) Then
+            If (Not (m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)))) Then
                 Throw New System.Exception("Stored Procedure 'pr_FunktionStelle_Plattform_SelectAll' " & _
                                            "reported the ErrorCode: " & _
                                            m_iErrorCode.ToString())

@@ -56,7 +56,7 @@ Public Class clsFunktionstelle
 			m_iRowsAffected = cmdToExecute.ExecuteNonQuery()
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Funktionstelle_Insert' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -106,7 +106,7 @@ Public Class clsFunktionstelle
 			m_iRowsAffected = cmdToExecute.ExecuteNonQuery()
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Funktionstelle_Update' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -148,7 +148,7 @@ Public Class clsFunktionstelle
 			m_iRowsAffected = cmdToExecute.ExecuteNonQuery()
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Funktionstelle_Delete' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -196,7 +196,7 @@ Public Class clsFunktionstelle
 			dataAdapter.Fill(resultTable)
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Funktionstelle_SelectOne' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -288,7 +288,7 @@ Public Class clsFunktionstelle
 			dataAdapter.Fill(resultTable)
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Funktionstelle_SelectAll' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 

@@ -79,7 +79,7 @@ Public Class clsFunktionstelle_Berechtigung : Inherits clsDBInteractionBase
 		
 			' SqlInt32.Equals is false for a NULL error code as well, so a NULL output also
 			' ends in the exception.
-			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk)) Then
 				' This throw is inside the Try, so callers get the wrapper from the Catch,
 				' with this message as InnerException. The method never returns False.
 				Throw New Exception("Stored Procedure 'pr_Funktionstelle_Berechtigung_Insert' reported the ErrorCode: " & m_iErrorCode.toString)
@@ -134,7 +134,7 @@ Public Class clsFunktionstelle_Berechtigung : Inherits clsDBInteractionBase
 			m_iRowsAffected = scmUpdate.ExecuteNonQuery
 			m_iErrorCode = New SqlTypes.SqlInt32(CInt(CType(scmUpdate.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32)))
 
-			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Funktionstelle_Berechtigung_Update' reported the ErrorCode: " & m_iErrorCode.toString)
 			Else  
 				Return True
@@ -174,7 +174,7 @@ Public Class clsFunktionstelle_Berechtigung : Inherits clsDBInteractionBase
 			m_iRowsAffected = scmDelete.ExecuteNonQuery
 			m_iErrorCode = New SqlTypes.SqlInt32(CInt(CType(scmDelete.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32)))
 			
-			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Funktionstelle_Berechtigung_Delete' reported the ErrorCode: " & m_iErrorCode.toString)
 			Else  
 				Return True
@@ -222,7 +222,7 @@ Public Class clsFunktionstelle_Berechtigung : Inherits clsDBInteractionBase
 			
 			m_iErrorCode = New SqlTypes.SqlInt32(CInt(CType(scmSelectOne.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32)))
 			
-			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Funktionstelle_Berechtigung_SelectOne' reported the ErrorCode: " & m_iErrorCode.toString)
 			Else  
 				' On an empty result every field keeps its previous value and an empty table
@@ -331,7 +331,7 @@ Public Class clsFunktionstelle_Berechtigung : Inherits clsDBInteractionBase
 			
 			m_iErrorCode = New SqlTypes.SqlInt32(CInt(CType(scmSelectAll.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32)))
 			
-			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Funktionstelle_Berechtigung_SelectAll' reported the ErrorCode: " & m_iErrorCode.toString)
 			End If
 			' Reached only when the error code is 0; any other code throws above.

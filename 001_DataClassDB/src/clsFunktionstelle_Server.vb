@@ -220,7 +220,7 @@ Public Class clsFunktionstelle_Server
 
 			' Success depends only on this code. m_iRowsAffected is stored but not checked, so
 			' zero affected rows still returns True when the code is 0.
-			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then Throw New Exception("Stored Procedure 'pr_Funktionstelle_Server_Insert' reported the ErrorCode: " + m_iErrorCode.ToString())
+			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk)) Then Throw New Exception("Stored Procedure 'pr_Funktionstelle_Server_Insert' reported the ErrorCode: " + m_iErrorCode.ToString())
 
 			Return True
 
@@ -272,7 +272,7 @@ Public Class clsFunktionstelle_Server
 			    ' caller set. Only the error code is refreshed.
 			    m_iErrorCode = New SqlTypes.SqlInt32(CType(oCmd.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32))
 
-			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then Throw New Exception("Stored Procedure 'pr_Funktionstelle_Server_Update' reported the ErrorCode: " + m_iErrorCode.ToString())
+			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk)) Then Throw New Exception("Stored Procedure 'pr_Funktionstelle_Server_Update' reported the ErrorCode: " + m_iErrorCode.ToString())
 
 			Return True
 
@@ -311,7 +311,7 @@ Public Class clsFunktionstelle_Server
 
 			    m_iErrorCode = New SqlTypes.SqlInt32(CType(oCmd.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32))
 
-			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then Throw New Exception("Stored Procedure 'pr_Funktionstelle_Server_Delete' reported the ErrorCode: " + m_iErrorCode.ToString())
+			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk)) Then Throw New Exception("Stored Procedure 'pr_Funktionstelle_Server_Delete' reported the ErrorCode: " + m_iErrorCode.ToString())
 
 			Return True
 
@@ -354,7 +354,7 @@ Public Class clsFunktionstelle_Server
 			    ' available. So the error code is read after Fill, never before.
 			    m_iErrorCode = New SqlTypes.SqlInt32(CType(oCmd.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32))
 
-			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then Throw New Exception("Stored Procedure 'pr_Funktionstelle_Server_SelectOne' reported the ErrorCode: " + m_iErrorCode.ToString())
+			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk)) Then Throw New Exception("Stored Procedure 'pr_Funktionstelle_Server_SelectOne' reported the ErrorCode: " + m_iErrorCode.ToString())
 
 			' Only the first row is copied into the fields. If no row comes back, every field
 			' keeps its previous value and an empty table is returned, so callers must check
@@ -452,7 +452,7 @@ Public Class clsFunktionstelle_Server
 
 			    m_iErrorCode = New SqlTypes.SqlInt32(CType(oCmd.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32))
 
-			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then Throw New Exception("Stored Procedure 'pr_Funktionstelle_Server_SelectAll' reported the ErrorCode: " + m_iErrorCode.ToString())
+			If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk)) Then Throw New Exception("Stored Procedure 'pr_Funktionstelle_Server_SelectAll' reported the ErrorCode: " + m_iErrorCode.ToString())
 
  			Return oDataTable
 

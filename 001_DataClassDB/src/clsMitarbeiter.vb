@@ -46,7 +46,7 @@ Public Class clsMitarbeiter
 			m_iRowsAffected = cmdToExecute.ExecuteNonQuery()
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Mitarbeiter_Insert' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -91,7 +91,7 @@ Public Class clsMitarbeiter
 			m_iRowsAffected = cmdToExecute.ExecuteNonQuery()
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Mitarbeiter_Update' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -133,7 +133,7 @@ Public Class clsMitarbeiter
 			m_iRowsAffected = cmdToExecute.ExecuteNonQuery()
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Mitarbeiter_Delete' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -181,7 +181,7 @@ Public Class clsMitarbeiter
 			dataAdapter.Fill(resultTable)
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Mitarbeiter_SelectOne' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -248,7 +248,7 @@ Public Class clsMitarbeiter
 			dataAdapter.Fill(resultTable)
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Mitarbeiter_SelectAll' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 

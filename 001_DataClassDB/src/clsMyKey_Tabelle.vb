@@ -42,7 +42,7 @@ Public Class clsMyKey_Tabelle
 			m_iRowsAffected = cmdToExecute.ExecuteNonQuery()
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_MyKey_Tabelle_Insert' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -85,7 +85,7 @@ Public Class clsMyKey_Tabelle
 			m_iRowsAffected = cmdToExecute.ExecuteNonQuery()
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_MyKey_Tabelle_Update' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -127,7 +127,7 @@ Public Class clsMyKey_Tabelle
 			m_iRowsAffected = cmdToExecute.ExecuteNonQuery()
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_MyKey_Tabelle_Delete' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -175,7 +175,7 @@ Public Class clsMyKey_Tabelle
 			dataAdapter.Fill(resultTable)
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_MyKey_Tabelle_SelectOne' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -232,7 +232,7 @@ Public Class clsMyKey_Tabelle
 			dataAdapter.Fill(resultTable)
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_MyKey_Tabelle_SelectAll' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 

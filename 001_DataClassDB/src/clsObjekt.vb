@@ -48,7 +48,7 @@ Public Class clsObjekt
 			m_iRowsAffected = cmdToExecute.ExecuteNonQuery()
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Objekt_Insert' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -94,7 +94,7 @@ Public Class clsObjekt
 			m_iRowsAffected = cmdToExecute.ExecuteNonQuery()
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Objekt_Update' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -136,7 +136,7 @@ Public Class clsObjekt
 			m_iRowsAffected = cmdToExecute.ExecuteNonQuery()
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Objekt_Delete' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -184,7 +184,7 @@ Public Class clsObjekt
 			dataAdapter.Fill(resultTable)
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Objekt_SelectOne' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -256,7 +256,7 @@ Public Class clsObjekt
 			dataAdapter.Fill(resultTable)
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Objekt_SelectAll' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 

@@ -58,7 +58,7 @@ Public Class clsPersonal
 			m_iRowsAffected = cmdToExecute.ExecuteNonQuery()
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Personal_Insert' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -109,7 +109,7 @@ Public Class clsPersonal
 			m_iRowsAffected = cmdToExecute.ExecuteNonQuery()
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Personal_Update' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -151,7 +151,7 @@ Public Class clsPersonal
 			m_iRowsAffected = cmdToExecute.ExecuteNonQuery()
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Personal_Delete' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -199,7 +199,7 @@ Public Class clsPersonal
 			dataAdapter.Fill(resultTable)
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Personal_SelectOne' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -296,7 +296,7 @@ Public Class clsPersonal
 			dataAdapter.Fill(resultTable)
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Personal_SelectAll' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 

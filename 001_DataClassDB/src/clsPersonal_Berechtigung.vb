@@ -112,7 +112,7 @@ Public Class clsPersonal_Berechtigung
       ' Output values are only available after execution, so the check must follow
       ' ExecuteNonQuery. Any non-zero code, including a negative one, counts as failure even when
       ' rows were written.
-      If (m_iErrorCode.Equals(New SqlInt32(0)) = False) Then
+      If (m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) = False) Then
         Throw New Exception("Stored Procedure 'pr_Personal_Berechtigung_Insert' reported the ErrorCode: " & m_iErrorCode.ToString)
       End If
       
@@ -181,7 +181,7 @@ Public Class clsPersonal_Berechtigung
 			
 			m_iErrorCode = New SqlInt32(CType(CType(scmDBCommand.Parameters("@iErrorCode").Value, SqlInt32), Integer))
 
-      If (m_iErrorCode.Equals(New SqlInt32(0)) = False) Then
+      If (m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) = False) Then
         Throw New Exception("Stored Procedure 'pr_Personal_Berechtigung_Update' reported the ErrorCode: " & m_iErrorCode.ToString)
       End If
       
@@ -234,7 +234,7 @@ Public Class clsPersonal_Berechtigung
 			
 			m_iErrorCode = New SqlInt32(CType(CType(scmDBCommand.Parameters("@iErrorCode").Value, SqlInt32), Integer))
 
-      If (m_iErrorCode.Equals(New SqlInt32(0)) = False) Then
+      If (m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) = False) Then
         Throw New Exception("Stored Procedure 'pr_Personal_Berechtigung_Delete' reported the ErrorCode: " & m_iErrorCode.ToString)
       End If
       
@@ -297,7 +297,7 @@ Public Class clsPersonal_Berechtigung
 			
 			m_iErrorCode = New SqlInt32(CType(CType(scmDBCommand.Parameters("@iErrorCode").Value, SqlInt32), Integer))
 
-      If (m_iErrorCode.Equals(New SqlInt32(0)) = False) Then
+      If (m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) = False) Then
         Throw New Exception("Stored Procedure 'pr_Personal_Berechtigung_SelectOne' reported the ErrorCode: " & m_iErrorCode.ToString)
       End If
 			
@@ -416,7 +416,7 @@ Public Class clsPersonal_Berechtigung
 			
 			m_iErrorCode = New SqlInt32(CType(CType(scmDBCommand.Parameters("@iErrorCode").Value, SqlInt32), Integer))
 
-      If (m_iErrorCode.Equals(New SqlInt32(0)) = False) Then
+      If (m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) = False) Then
         Throw New Exception("Stored Procedure 'pr_Personal_Berechtigung_SelectAll' reported the ErrorCode: " & m_iErrorCode.ToString)
       End If
       

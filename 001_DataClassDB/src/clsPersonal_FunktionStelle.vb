@@ -87,7 +87,7 @@ Public Class clsPersonal_FunktionStelle
             ' This check runs inside the Try, so a nonzero procedure code also reaches the
             ' Catch and is wrapped. m_iErrorCode is assigned first, so the code can still be
             ' read after the failure.
-            If Not Me.m_iErrorCode.Equals(New SqlInt32(0)) Then Throw New Exception("Stored Procedure 'pr_Personal_FunktionStelle_Insert' reported the ErrorCode: " & Me.m_iErrorCode.ToString)
+            If Not Me.m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then Throw New Exception("Stored Procedure 'pr_Personal_FunktionStelle_Insert' reported the ErrorCode: " & Me.m_iErrorCode.ToString)
 
             Return True
         Catch ex As Exception
@@ -136,7 +136,7 @@ Public Class clsPersonal_FunktionStelle
 
             Me.m_iErrorCode = New SqlInt32(CInt(CType(cmdToExecute.Parameters("@iErrorCode").Value, SqlInt32)))
 
-            If Not Me.m_iErrorCode.Equals(New SqlInt32(0)) Then Throw New Exception("Stored Procedure 'pr_Personal_FunktionStelle_Update' reported the ErrorCode: " & Me.m_iErrorCode.ToString)
+            If Not Me.m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then Throw New Exception("Stored Procedure 'pr_Personal_FunktionStelle_Update' reported the ErrorCode: " & Me.m_iErrorCode.ToString)
 
             Return True
         Catch ex As Exception
@@ -176,7 +176,7 @@ Public Class clsPersonal_FunktionStelle
 
             Me.m_iErrorCode = New SqlInt32(CInt(CType(cmdToExecute.Parameters("@iErrorCode").Value, SqlInt32)))
 
-            If Not Me.m_iErrorCode.Equals(New SqlInt32(0)) Then Throw New Exception("Stored Procedure 'pr_Personal_FunktionStelle_Delete' reported the ErrorCode: " & Me.m_iErrorCode.ToString)
+            If Not Me.m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then Throw New Exception("Stored Procedure 'pr_Personal_FunktionStelle_Delete' reported the ErrorCode: " & Me.m_iErrorCode.ToString)
 
             Return True
         Catch ex As Exception
@@ -220,7 +220,7 @@ Public Class clsPersonal_FunktionStelle
             ' error code can be read only once Fill has consumed every result.
             Me.m_iErrorCode = New SqlInt32(CInt(CType(cmdToExecute.Parameters("@iErrorCode").Value, SqlInt32)))
 
-            If Not Me.m_iErrorCode.Equals(New SqlInt32(0)) Then Throw New Exception("Stored Procedure 'pr_Personal_FunktionStelle_SelectOne' reported the ErrorCode: " & Me.m_iErrorCode.ToString)
+            If Not Me.m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then Throw New Exception("Stored Procedure 'pr_Personal_FunktionStelle_SelectOne' reported the ErrorCode: " & Me.m_iErrorCode.ToString)
 
 
             ' Only the first row is copied into the fields. If no row is found, the fields
@@ -318,7 +318,7 @@ Public Class clsPersonal_FunktionStelle
 
             Me.m_iErrorCode = New SqlInt32(CInt(CType(cmdToExecute.Parameters("@iErrorCode").Value, SqlInt32)))
 
-            If Not Me.m_iErrorCode.Equals(New SqlInt32(0)) Then Throw New Exception("Stored Procedure 'pr_Personal_FunktionStelle_SelectAll' reported the ErrorCode: " & Me.m_iErrorCode.ToString)
+            If Not Me.m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then Throw New Exception("Stored Procedure 'pr_Personal_FunktionStelle_SelectAll' reported the ErrorCode: " & Me.m_iErrorCode.ToString)
 
             Return tblToReturn
         Catch ex As Exception

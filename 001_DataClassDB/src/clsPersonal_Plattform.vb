@@ -83,7 +83,7 @@ Public Class clsPersonal_Plattform
             ' Integer and gets wrapped like any other error.
             m_iErrorCode = New System.Data.SqlTypes.SqlInt32(CType(CType(cmdToExecute.Parameters("@iErrorCode").Value, System.Data.SqlTypes.SqlInt32), Integer))
 
-            If (Not (m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(0)))) Then
+            If (Not (m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(LLBLError.AllOk)))) Then
                 ' This exception is raised inside the Try, so the Catch below wraps it.
                 ' Callers find the procedure's code only in the InnerException message. The
                 ' method never returns False: it either returns True or throws.
@@ -147,7 +147,7 @@ Public Class clsPersonal_Plattform
             m_iRowsAffected = cmdToExecute.ExecuteNonQuery
             m_iErrorCode = New System.Data.SqlTypes.SqlInt32(CType(CType(cmdToExecute.Parameters("@iErrorCode").Value, System.Data.SqlTypes.SqlInt32), Integer))
 
-            If (Not (m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(0)))) Then
+            If (Not (m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(LLBLError.AllOk)))) Then
                 Throw New Exception("Stored Procedure 'pr_Personal_Plattform_Update' reported the ErrorCode: " + m_iErrorCode.ToString())
             End If
 
@@ -193,7 +193,7 @@ Public Class clsPersonal_Plattform
             m_iRowsAffected = cmdToExecute.ExecuteNonQuery
             m_iErrorCode = New System.Data.SqlTypes.SqlInt32(CType(CType(cmdToExecute.Parameters("@iErrorCode").Value, System.Data.SqlTypes.SqlInt32), Integer))
 
-            If (Not (m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(0)))) Then
+            If (Not (m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(LLBLError.AllOk)))) Then
                 Throw New Exception("Stored Procedure 'pr_Personal_Plattform_Delete' reported the ErrorCode: " + m_iErrorCode.ToString())
             End If
 
@@ -245,7 +245,7 @@ Public Class clsPersonal_Plattform
 
             m_iErrorCode = New System.Data.SqlTypes.SqlInt32(CType(CType(cmdToExecute.Parameters("@iErrorCode").Value, System.Data.SqlTypes.SqlInt32), Integer))
 
-            If (Not (m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(0)))) Then
+            If (Not (m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(LLBLError.AllOk)))) Then
                 Throw New Exception("Stored Procedure 'pr_Personal_Plattform_SelectOne' reported the ErrorCode: " + m_iErrorCode.ToString())
             End If
 
@@ -349,7 +349,7 @@ Public Class clsPersonal_Plattform
 
             m_iErrorCode = New System.Data.SqlTypes.SqlInt32(CType(CType(cmdToExecute.Parameters("@iErrorCode").Value, System.Data.SqlTypes.SqlInt32), Integer))
 
-            If (Not (m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(0)))) Then
+            If (Not (m_iErrorCode.Equals(New System.Data.SqlTypes.SqlInt32(LLBLError.AllOk)))) Then
                 Throw New Exception("Stored Procedure 'pr_Personal_Plattform_SelectAll' reported the ErrorCode: " + m_iErrorCode.ToString())
             End If
 

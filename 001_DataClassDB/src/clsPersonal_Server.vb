@@ -83,7 +83,7 @@ Public Class clsPersonal_Server
 			' Any code other than 0 counts as failure, even if rows were changed. The exception is
 			' raised inside the Try, so callers receive it as the InnerException of the wrapper
 			' thrown by the Catch.
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Personal_Server_Insert' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -151,7 +151,7 @@ Public Class clsPersonal_Server
 			m_iRowsAffected = cmdToExecute.ExecuteNonQuery()
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Personal_Server_Update' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -195,7 +195,7 @@ Public Class clsPersonal_Server
 			m_iRowsAffected = cmdToExecute.ExecuteNonQuery()
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Personal_Server_Delete' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -246,7 +246,7 @@ Public Class clsPersonal_Server
 			' before it returns. Reading @iErrorCode before Fill would give no value.
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Personal_Server_SelectOne' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 
@@ -349,7 +349,7 @@ Public Class clsPersonal_Server
 			dataAdapter.Fill(resultTable)
 			m_iErrorCode = CType(DirectCast(cmdToExecute.Parameters("@iErrorCode").Value, Global.System.Data.SqlTypes.SqlInt32), Int32)
 
-			If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+			If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
 				Throw New Exception("Stored Procedure 'pr_Personal_Server_SelectAll' reported the ErrorCode: " + m_iErrorCode.ToString)
 			End If
 

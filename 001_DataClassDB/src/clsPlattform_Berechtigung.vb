@@ -79,7 +79,7 @@ Public Class clsPlattform_Berechtigung
 
             ' Any non-zero code counts as failure, even if rows were changed. This exception
             ' is wrapped again by the Catch below.
-            If Not Me.m_iErrorCode.Equals(New SqlInt32(0)) Then
+            If Not Me.m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
                 Throw New Exception("Stored Procedure 'pr_Plattform_Berechtigung_Insert' reported the ErrorCode: " & Me.m_iErrorCode.ToString)
             End If
 
@@ -139,7 +139,7 @@ Public Class clsPlattform_Berechtigung
 
             Me.m_iErrorCode = New SqlInt32(CInt(CType(_Command.Parameters("@iErrorCode").Value, SqlInt32)))
 
-            If Not Me.m_iErrorCode.Equals(New SqlInt32(0)) Then
+            If Not Me.m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
                 Throw New Exception("Stored Procedure 'pr_Plattform_Berechtigung_Update' reported the ErrorCode: " & Me.m_iErrorCode.ToString)
             End If
 
@@ -180,7 +180,7 @@ Public Class clsPlattform_Berechtigung
 
             Me.m_iErrorCode = New SqlInt32(CInt(CType(_Command.Parameters("@iErrorCode").Value, SqlInt32)))
 
-            If Not Me.m_iErrorCode.Equals(New SqlInt32(0)) Then
+            If Not Me.m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
                 Throw New Exception("Stored Procedure 'pr_Plattform_Berechtigung_Delete' reported the ErrorCode: " & Me.m_iErrorCode.ToString)
             End If
 
@@ -228,7 +228,7 @@ Public Class clsPlattform_Berechtigung
 
             Me.m_iErrorCode = New SqlInt32(CInt(CType(_Command.Parameters("@iErrorCode").Value, SqlInt32)))
 
-            If Not Me.m_iErrorCode.Equals(New SqlInt32(0)) Then
+            If Not Me.m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
                 Throw New Exception("Stored Procedure 'pr_Plattform_Berechtigung_SelectOne' reported the ErrorCode: " & Me.m_iErrorCode.ToString)
             End If
 
@@ -328,7 +328,7 @@ Public Class clsPlattform_Berechtigung
 
             Me.m_iErrorCode = New SqlInt32(CInt(CType(_Command.Parameters("@iErrorCode").Value, SqlInt32)))
 
-            If Not Me.m_iErrorCode.Equals(New SqlInt32(0)) Then
+            If Not Me.m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
                 Throw New Exception("Stored Procedure 'pr_Plattform_Berechtigung_SelectAll' reported the ErrorCode: " & Me.m_iErrorCode.ToString)
             End If
 

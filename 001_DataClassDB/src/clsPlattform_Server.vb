@@ -84,7 +84,7 @@ Public Class clsPlattform_Server
             ' A non-zero code is raised even though the statement ran. This class never
             ' commits or rolls back, so any pending shared transaction stays open for the
             ' provider's owner to decide.
-            If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then 'ErrorCode must be 0 for no Error.
+            If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk)) Then 'ErrorCode must be 0 for no Error.
                 Throw New System.Exception("Stored Procedure 'pr_Plattform_Server_Insert' reported the ErrorCode: " + m_iErrorCode.ToString)
             End If
 
@@ -153,7 +153,7 @@ Public Class clsPlattform_Server
             Me.m_iErrorCode = CType(acmdMyCommand.Parameters.Item("@iErrorCode").Value, SqlTypes.SqlInt32)
 
 
-            If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then 'ErrorCode must be 0 for no Error.
+            If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk)) Then 'ErrorCode must be 0 for no Error.
                 Throw New System.Exception("Stored Procedure 'pr_Plattform_Server_Update' reported the ErrorCode: " + m_iErrorCode.ToString)
             End If
 
@@ -206,7 +206,7 @@ Public Class clsPlattform_Server
             Me.m_iErrorCode = CType(acmdMyCommand.Parameters.Item("@iErrorCode").Value, SqlTypes.SqlInt32)
 
 
-            If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then 'ErrorCode must be 0 for no Error.
+            If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk)) Then 'ErrorCode must be 0 for no Error.
                 Throw New System.Exception("Stored Procedure 'pr_Plattform_Server_Delete' reported the ErrorCode: " + m_iErrorCode.ToString)
             End If
 
@@ -268,7 +268,7 @@ Public Class clsPlattform_Server
             Me.m_iErrorCode = CType(acmdMyCommand.Parameters.Item("@iErrorCode").Value, SqlTypes.SqlInt32)
 
 
-            If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then 'ErrorCode must be 0 for no Error.
+            If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk)) Then 'ErrorCode must be 0 for no Error.
                 Throw New System.Exception("Stored Procedure 'pr_Plattform_Server_SelectOne' reported the ErrorCode: " + m_iErrorCode.ToString)
             End If
 
@@ -398,7 +398,7 @@ Public Class clsPlattform_Server
             Me.m_iErrorCode = CType(acmdMyCommand.Parameters.Item("@iErrorCode").Value, SqlTypes.SqlInt32)
 
 
-            If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then 'ErrorCode must be 0 for no Error.
+            If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk)) Then 'ErrorCode must be 0 for no Error.
                 Throw New System.Exception("Stored Procedure 'pr_Plattform_Server_SelectAll' reported the ErrorCode: " + m_iErrorCode.ToString)
             End If
 

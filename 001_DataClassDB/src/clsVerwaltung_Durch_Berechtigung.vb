@@ -69,7 +69,7 @@ Private m_sBeschreibung As SqlString  'local copy
 
 			' A nonzero code from the procedure becomes an exception here. The catch below then
 			' wraps it, so callers find this message, including the code, in InnerException.
-			If Not (Me.m_iErrorCode.Equals(New SqlInt32(0))) Then
+			If Not (Me.m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk))) Then
 				Throw (New Exception("Stored Procedure 'pr_Verwaltung_Durch_Berechtigung_Insert' reported the ErrorCode: " & Me.m_iErrorCode.ToString))
 			End If
 
@@ -133,7 +133,7 @@ Private m_sBeschreibung As SqlString  'local copy
 
   		m_iErrorCode = CType(CType(scmSqlCommand.Parameters("@iErrorCode").Value, SqlInt32), Integer)
 
-			If Not (Me.m_iErrorCode.Equals(New SqlInt32(0))) Then
+			If Not (Me.m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk))) Then
 				Throw (New Exception("Stored Procedure 'pr_Verwaltung_Durch_Berechtigung_Update' reported the ErrorCode: " & Me.m_iErrorCode.ToString))
 			End If
 
@@ -183,7 +183,7 @@ Private m_sBeschreibung As SqlString  'local copy
 
   		m_iErrorCode = CType(CType(scmSqlCommand.Parameters("@iErrorCode").Value, SqlInt32), Integer)
 
-			If Not (Me.m_iErrorCode.Equals(New SqlInt32(0))) Then
+			If Not (Me.m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk))) Then
 				Throw (New Exception("Stored Procedure 'pr_Verwaltung_Durch_Berechtigung_Delete' reported the ErrorCode: " & Me.m_iErrorCode.ToString))
 			End If
 
@@ -238,7 +238,7 @@ Private m_sBeschreibung As SqlString  'local copy
   		' once the result reader is closed, and Fill closes it before returning.
   		m_iErrorCode = CType(CType(scmSqlCommand.Parameters("@iErrorCode").Value, SqlInt32), Integer)
 
-			If Not (Me.m_iErrorCode.Equals(New SqlInt32(0))) Then
+			If Not (Me.m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk))) Then
 				Throw (New Exception("Stored Procedure 'pr_Verwaltung_Durch_Berechtigung_SelectOne' reported the ErrorCode: " & Me.m_iErrorCode.ToString))
 			End If
 
@@ -345,7 +345,7 @@ Private m_sBeschreibung As SqlString  'local copy
 
   		m_iErrorCode = CType(CType(scmSqlCommand.Parameters("@iErrorCode").Value, SqlInt32), Integer)
 
-			If Not (Me.m_iErrorCode.Equals(New SqlInt32(0))) Then
+			If Not (Me.m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk))) Then
 				Throw (New Exception("Stored Procedure 'pr_Verwaltung_Durch_Berechtigung_SelectAll' reported the ErrorCode: " & Me.m_iErrorCode.ToString))
 			End If
 

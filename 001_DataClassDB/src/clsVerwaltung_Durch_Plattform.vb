@@ -82,7 +82,7 @@ Public Class clsVerwaltung_Durch_Plattform
                ' A NULL error code makes the CInt conversion throw. That lands in the catch below
                ' and is reported as a failed insert, just like a nonzero code.
                Me.m_iErrorCode = New SqlInt32(CInt(CType(stcmd.Parameters("@iErrorCode").Value, SqlInt32)))
-               If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+               If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
                    ' This throw is inside the Try, so callers get the wrapping exception below,
                    ' with this message as its inner exception.
                    Throw New System.Exception("Stored Procedure 'pr_Verwaltung_Durch_Plattform_Insert' reported the ErrorCode: " & m_iErrorCode.ToString())
@@ -136,7 +136,7 @@ Public Class clsVerwaltung_Durch_Plattform
                End If
                Me.m_iRowsAffected = stcmd.ExecuteNonQuery()
                Me.m_iErrorCode = New SqlInt32(CInt(CType(stcmd.Parameters("@iErrorCode").Value, SqlInt32)))
-               If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+               If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
                    Throw New System.Exception("Stored Procedure 'pr_Verwaltung_Durch_Plattform_Update' reported the ErrorCode: " & m_iErrorCode.ToString())
                End If
                Return True
@@ -172,7 +172,7 @@ Public Class clsVerwaltung_Durch_Plattform
                End If
                Me.m_iRowsAffected = stcmd.ExecuteNonQuery()
                Me.m_iErrorCode = New SqlInt32(CInt(CType(stcmd.Parameters("@iErrorCode").Value, SqlInt32)))
-               If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+               If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
                    Throw New System.Exception("Stored Procedure 'pr_Verwaltung_Durch_Plattform_Delete' reported the ErrorCode: " & m_iErrorCode.ToString())
                End If
                Return True
@@ -213,7 +213,7 @@ Public Class clsVerwaltung_Durch_Plattform
                ' reader is closed. Fill closes it before returning, so the error code must be
                ' read after Fill and not before.
                Me.m_iErrorCode = New SqlInt32(CInt(CType(stcmd.Parameters("@iErrorCode").Value, SqlInt32)))
-               If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+               If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
                    Throw New System.Exception("Stored Procedure 'pr_Verwaltung_Durch_Plattform_SelectOne' reported the ErrorCode: " & m_iErrorCode.ToString())
                End If
                ' With no matching row, the fields keep their previous values and an empty table
@@ -314,7 +314,7 @@ Public Class clsVerwaltung_Durch_Plattform
                ' object's fields.
                stadp.Fill(tblData)
                Me.m_iErrorCode = New SqlInt32(CInt(CType(stcmd.Parameters("@iErrorCode").Value, SqlInt32)))
-               If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+               If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
                    Throw New System.Exception("Stored Procedure 'pr_Verwaltung_Durch_Plattform_SelectAll' reported the ErrorCode: " & m_iErrorCode.ToString())
                End If
                Return tblData

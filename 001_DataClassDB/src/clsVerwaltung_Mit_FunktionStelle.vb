@@ -101,7 +101,7 @@ Public Class clsVerwaltung_Mit_FunktionStelle : Inherits clsDBInteractionBase
             ' find the procedure's code in InnerException, not in the outer message.
             m_iErrorCode = New SqlInt32(CType(myCommand.Parameters("@iErrorCode").Value, SqlInt32))
             'Bubble an Exception to the Errormanagement if the ReturnValue of the SPROC is not 0
-            If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+            If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
                 'the StoreProcedure reported an Errorcode
                 Throw New Exception("Stored Procedure 'pr_Verwaltung_Mit_FunktionStelle_Insert' reported the ErrorCode: " & m_iErrorCode.ToString)
             End If
@@ -179,7 +179,7 @@ Public Class clsVerwaltung_Mit_FunktionStelle : Inherits clsDBInteractionBase
             'Get Output Parameter
             m_iErrorCode = New SqlInt32(CType(myCommand.Parameters("@iErrorCode").Value, SqlInt32))
             'Bubble an Exception to the Errormanagement if the ReturnValue of the SPROC is not 0
-            If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+            If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
                 'the StoreProcedure reported an Errorcode
                 Throw New Exception("Stored Procedure 'pr_Verwaltung_Mit_FunktionStelle_Update' reported the ErrorCode: " & m_iErrorCode.ToString)
             End If
@@ -234,7 +234,7 @@ Public Class clsVerwaltung_Mit_FunktionStelle : Inherits clsDBInteractionBase
             'Get Output Parameter
             m_iErrorCode = New SqlInt32(CType(myCommand.Parameters("@iErrorCode").Value, SqlInt32))
             'Bubble an Exception to the Errormanagement if the ReturnValue of the SPROC is not 0
-            If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+            If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
                 'the StoreProcedure reported an Errorcode
                 Throw New Exception("Stored Procedure 'pr_Verwaltung_Mit_FunktionStelle_Delete' reported the ErrorCode: " & m_iErrorCode.ToString)
             End If
@@ -297,7 +297,7 @@ Public Class clsVerwaltung_Mit_FunktionStelle : Inherits clsDBInteractionBase
             'Get Output Parameter
             m_iErrorCode = New SqlInt32(CType(myCommand.Parameters("@iErrorCode").Value, SqlInt32))
             'Bubble an Exception to the Errormanagement if the ReturnValue of the SPROC is not 0
-            If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+            If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
                 'the StoreProcedure reported an Errorcode
                 Throw New Exception("Stored Procedure 'pr_Verwaltung_Mit_FunktionStelle_SelectOne' reported the ErrorCode: " & m_iErrorCode.ToString)
             End If
@@ -414,7 +414,7 @@ Public Class clsVerwaltung_Mit_FunktionStelle : Inherits clsDBInteractionBase
             'Get Output Parameter
             m_iErrorCode = New SqlInt32(CType(myCommand.Parameters("@iErrorCode").Value, SqlInt32))
             'Bubble an Exception to the Errormanagement if the ReturnValue of the SPROC is not 0
-            If Not m_iErrorCode.Equals(New SqlInt32(0)) Then
+            If Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) Then
                 'the StoreProcedure reported an Errorcode
                 Throw New Exception("Stored Procedure 'pr_Verwaltung_Mit_FunktionStelle_SelectAll' reported the ErrorCode: " & m_iErrorCode.ToString)
             End If

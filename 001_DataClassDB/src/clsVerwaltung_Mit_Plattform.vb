@@ -74,7 +74,7 @@ Public Class clsVerwaltung_Mit_Plattform
 			' A nonzero error code is thrown inside the Try, so the Catch below wraps it
 			' again; callers see the outer message with the code in the inner exception. This
 			' method never returns False.
-			If m_iErrorCode.Equals(New SqlInt32(0)) = False Then
+			If m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) = False Then
 				Throw New Exception("Stored Procedure 'pr_Verwaltung_Mit_Plattform_Insert' reported the ErrorCode: " + m_iErrorCode.ToString)
 			Else
 				Return True
@@ -128,7 +128,7 @@ Public Class clsVerwaltung_Mit_Plattform
 			' Retrieve output parameters
 			m_iErrorCode = CType(CType(cmdToExecute.Parameters("@iErrorCode").Value, SqlInt32), Int32)
 
-			If m_iErrorCode.Equals(New SqlInt32(0)) = False Then
+			If m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) = False Then
 				Throw New Exception("Stored Procedure 'pr_Verwaltung_Mit_Plattform_Update' reported the ErrorCode: " + m_iErrorCode.ToString)
 			Else
 				Return True
@@ -170,7 +170,7 @@ Public Class clsVerwaltung_Mit_Plattform
 			' Retrieve output parameters
 			m_iErrorCode = CType(CType(cmdToExecute.Parameters("@iErrorCode").Value, SqlInt32), Int32)
 
-			If m_iErrorCode.Equals(New SqlInt32(0)) = False Then
+			If m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) = False Then
 				Throw New Exception("Stored Procedure 'pr_Verwaltung_Mit_Plattform_Delete' reported the ErrorCode: " + m_iErrorCode.ToString)
 			Else
 				Return True
@@ -218,7 +218,7 @@ Public Class clsVerwaltung_Mit_Plattform
 			' Retrieve output parameters
 			m_iErrorCode = CType(CType(cmdToExecute.Parameters("@iErrorCode").Value, SqlInt32), Int32)
 
-			If m_iErrorCode.Equals(New SqlInt32(0)) = False Then
+			If m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) = False Then
 				Throw New Exception("Stored Procedure 'pr_Verwaltung_Mit_Plattform_SelectOne' reported the ErrorCode: " + m_iErrorCode.ToString)
 			Else
 				' With no matching row the fields keep their earlier values and an empty table
@@ -331,7 +331,7 @@ Public Class clsVerwaltung_Mit_Plattform
 			' Retrieve output parameters
 			m_iErrorCode = CType(CType(cmdToExecute.Parameters("@iErrorCode").Value, SqlInt32), Int32)
 
-			If m_iErrorCode.Equals(New SqlInt32(0)) = False Then
+			If m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) = False Then
 				Throw New Exception("Stored Procedure 'pr_Verwaltung_Mit_Plattform_SelectAll' reported the ErrorCode: " + m_iErrorCode.ToString)
 			Else
 				Return result

@@ -85,7 +85,7 @@ Public Class clsVerwaltung_Mit_Server : Inherits clsDBInteractionBase
          m_iVerwaltung_Mit_ServerNr = New SqlTypes.SqlInt32(CType(cmdToExecute.Parameters("@iVerwaltung_Mit_ServerNr").Value, SqlTypes.SqlInt32).Value)
          m_iErrorCode = New SqlTypes.SqlInt32(CType(cmdToExecute.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32).Value)
          ' Any nonzero code counts as failure. The code is put into the message text.
-         If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(0))) Then
+         If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk))) Then
             Throw New Exception("Stored Procedure 'pr_Verwaltung_Mit_Server_Insert' reported the ErrorCode: " & m_iErrorCode.ToString)
          End If
          Return (True)
@@ -154,7 +154,7 @@ Public Class clsVerwaltung_Mit_Server : Inherits clsDBInteractionBase
          ' Get Output Parameters
          '
          m_iErrorCode = New SqlTypes.SqlInt32(CType(cmdToExecute.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32).Value)
-         If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(0))) Then
+         If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk))) Then
             Throw New Exception("Stored Procedure 'pr_Verwaltung_Mit_Server_Update' reported the ErrorCode: " & m_iErrorCode.ToString)
          End If
          Return (True)
@@ -208,7 +208,7 @@ Public Class clsVerwaltung_Mit_Server : Inherits clsDBInteractionBase
          ' Get Output Parameters
          '
          m_iErrorCode = New SqlTypes.SqlInt32(CType(cmdToExecute.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32).Value)
-         If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(0))) Then
+         If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk))) Then
             Throw New Exception("Stored Procedure 'pr_Verwaltung_Mit_Server_Delete' reported the ErrorCode: " & m_iErrorCode.ToString)
          End If
          Return (True)
@@ -274,7 +274,7 @@ Public Class clsVerwaltung_Mit_Server : Inherits clsDBInteractionBase
          ' Check for errors caused by the Stored Procedure
          '
          m_iErrorCode = New SqlTypes.SqlInt32(CType(cmdToExecute.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32).Value)
-         If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(0))) Then
+         If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk))) Then
             Throw New Exception("Stored Procedure 'pr_Verwaltung_Mit_Server_SelectOne' reported the ErrorCode: " & m_iErrorCode.ToString)
          End If
          '
@@ -390,7 +390,7 @@ Public Class clsVerwaltung_Mit_Server : Inherits clsDBInteractionBase
          m_iErrorCode = New SqlTypes.SqlInt32(CType(cmdToExecute.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32).Value)
          ' The error code is checked after the table is filled, so a nonzero code discards the
          ' filled rows by throwing.
-         If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(0))) Then
+         If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk))) Then
             Throw New Exception("Stored Procedure 'pr_Verwaltung_Mit_Server_SelectAll' reported the ErrorCode: " & m_iErrorCode.ToString)
          End If
          Return (dt)

@@ -82,7 +82,7 @@ Public Class clsVerwaltung_mit_Berechtigung : Inherits clsDBInteractionBase
             m_iVerwaltung_mit_BerechtigungNr = New SqlTypes.SqlInt32(CType(sqlcmd.Parameters("@iVerwaltung_mit_BerechtigungNr").Value, SqlTypes.SqlInt32))
             m_iErrorCode = New SqlTypes.SqlInt32(CType(sqlcmd.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32))
             ' Only a non-zero @iErrorCode raises an error. A row count of zero alone does not.
-            If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(0))) Then
+            If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk))) Then
                 Throw New Exception("Stored Procedure 'pr_Verwaltung_mit_Berechtigung_Insert' reported the ErrorCode: " & m_iErrorCode.ToString)
             End If
 
@@ -140,7 +140,7 @@ Public Class clsVerwaltung_mit_Berechtigung : Inherits clsDBInteractionBase
             ' procedure sets @iErrorCode.
             m_iRowsAffected = sqlcmd.ExecuteNonQuery()
             m_iErrorCode = New SqlTypes.SqlInt32(CType(sqlcmd.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32))
-            If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(0))) Then
+            If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk))) Then
                 Throw New Exception("Stored Procedure 'pr_Verwaltung_mit_Berechtigung_Update' reported the ErrorCode: " & m_iErrorCode.ToString)
             End If
 
@@ -182,7 +182,7 @@ Public Class clsVerwaltung_mit_Berechtigung : Inherits clsDBInteractionBase
 
             m_iRowsAffected = sqlcmd.ExecuteNonQuery()
             m_iErrorCode = New SqlTypes.SqlInt32(CType(sqlcmd.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32))
-            If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(0))) Then
+            If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk))) Then
                 Throw New Exception("Stored Procedure 'pr_Verwaltung_mit_Berechtigung_Delete' reported the ErrorCode: " & m_iErrorCode.ToString)
             End If
 
@@ -230,7 +230,7 @@ Public Class clsVerwaltung_mit_Berechtigung : Inherits clsDBInteractionBase
             ' Fill has closed its reader by now, which is when output parameters become
             ' readable.
             m_iErrorCode = New SqlTypes.SqlInt32(CType(sqlcmd.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32))
-            If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(0))) Then
+            If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk))) Then
                 Throw New Exception("Stored Procedure 'pr_Verwaltung_mit_Berechtigung_SelectOne' reported the ErrorCode: " & m_iErrorCode.ToString)
             End If
 
@@ -342,7 +342,7 @@ Public Class clsVerwaltung_mit_Berechtigung : Inherits clsDBInteractionBase
 
             dap.Fill(dt)
             m_iErrorCode = New SqlTypes.SqlInt32(CType(sqlcmd.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32))
-            If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(0))) Then
+            If Not (m_iErrorCode.Equals(New SqlTypes.SqlInt32(LLBLError.AllOk))) Then
                 Throw New Exception("Stored Procedure 'pr_Verwaltung_mit_Berechtigung_SelectAll' reported the ErrorCode: " & m_iErrorCode.ToString)
             End If
 

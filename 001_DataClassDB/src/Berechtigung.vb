@@ -43,7 +43,7 @@ Public Class Berechtigung
         mitarbeiter = New DB.clsMitarbeiter
         resultat = New DataTable
         mitarbeiter.cpMainConnectionProvider = conn
-        mitarbeiter.iMitarbeiternr = CInt(nr)
+        mitarbeiter.iMitarbeiternr = nr
         resultat = mitarbeiter.SelectOne()
         If resultat.Rows.Count = 0 Then
             mutierertext = "{" & nr.ToString & "}"
@@ -62,7 +62,7 @@ Public Class Berechtigung
     ''' </summary>
     Public Function Get_Data(ByVal Nr As Integer)
         cpMainConnectionProvider = conn
-        Me.iBerechtigungNr = CInt(Nr)
+        Me.iBerechtigungNr = Nr
         conn.OpenConnection()
         Try
             daten = SelectOne()
@@ -87,8 +87,8 @@ Public Class Berechtigung
     ''' </summary>
     Public Function Save_Data() As Integer
         cpMainConnectionProvider = conn
-        Me.iMutierer = CInt(Mitarbeiternr)
-        Me.daMutiert_am = CDate(Now)
+        Me.iMutierer = Mitarbeiternr
+        Me.daMutiert_am = Now
         conn.OpenConnection()
         Try
             Me.Update()
@@ -123,9 +123,9 @@ Public Class Berechtigung
         cpMainConnectionProvider = conn
         Me.iBerechtigungNr = CInt(nr)
         ' The copy gets a fresh creation date, not the one of its base record.
-        Me.daErstellt_am = CDate(Now)
-        Me.daMutiert_am = CDate(Now)
-        Me.iMutierer = CInt(Mitarbeiternr)
+        Me.daErstellt_am = Now
+        Me.daMutiert_am = Now
+        Me.iMutierer = Mitarbeiternr
         conn.OpenConnection()
         Try
             Me.Insert()
@@ -152,8 +152,8 @@ Public Class Berechtigung
         End If
         cpMainConnectionProvider = conn
         bAktiv = New SqlTypes.SqlBoolean(False)
-        daMutiert_am = CDate(Now)
-        iMutierer = CInt(Mitarbeiternr)
+        daMutiert_am = Now
+        iMutierer = Mitarbeiternr
         conn.OpenConnection()
         Try
             Me.Update()
@@ -199,10 +199,10 @@ Public Class Berechtigung
         Me.sBezeichnung = ""
         ' Permissions start at sequence 0 with no parent (iParentID 0).
         Me.iSequenz = 0
-        Me.bAktiv = CBool(1)
-        Me.daErstellt_am = CDate(Now)
-        Me.daMutiert_am = CDate(Now)
-        Me.iMutierer = CInt(Mitarbeiternr)
+        Me.bAktiv = True
+        Me.daErstellt_am = Now
+        Me.daMutiert_am = Now
+        Me.iMutierer = Mitarbeiternr
         cpMainConnectionProvider = conn
         iParentID = 0
         conn.OpenConnection()

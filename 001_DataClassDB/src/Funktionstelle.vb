@@ -42,7 +42,7 @@ Public Class Funktionstelle
         mitarbeiter = New DB.clsMitarbeiter
         resultat = New DataTable
         mitarbeiter.cpMainConnectionProvider = conn
-        mitarbeiter.iMitarbeiternr = CInt(nr)
+        mitarbeiter.iMitarbeiternr = nr
         resultat = mitarbeiter.SelectOne()
         If resultat.Rows.Count = 0 Then
             mutierertext = "{" & nr.ToString & "}"
@@ -57,7 +57,7 @@ Public Class Funktionstelle
 
     Public Function Get_Data(ByVal Nr As Integer)
         cpMainConnectionProvider = conn
-        Me.iFunktionstelleNr = CInt(Nr)
+        Me.iFunktionstelleNr = Nr
         conn.OpenConnection()
         Try
             daten = SelectOne()
@@ -76,8 +76,8 @@ Public Class Funktionstelle
 
     Public Function Save_Data() As Integer
         cpMainConnectionProvider = conn
-        Me.iMutierer = CInt(Mitarbeiternr)
-        Me.daMutiert_am = CDate(Now)
+        Me.iMutierer = Mitarbeiternr
+        Me.daMutiert_am = Now
         conn.OpenConnection()
         Try
             Me.Update()
@@ -106,9 +106,9 @@ Public Class Funktionstelle
 
         cpMainConnectionProvider = conn
         Me.iFunktionstelleNr = CInt(nr)
-        Me.daErstellt_am = CDate(Now)
-        Me.daMutiert_am = CDate(Now)
-        Me.iMutierer = CInt(Mitarbeiternr)
+        Me.daErstellt_am = Now
+        Me.daMutiert_am = Now
+        Me.iMutierer = Mitarbeiternr
         conn.OpenConnection()
         Try
             Me.Insert()
@@ -131,8 +131,8 @@ Public Class Funktionstelle
         End If
         cpMainConnectionProvider = conn
         bAktiv = New SqlTypes.SqlBoolean(False)
-        daMutiert_am = CDate(Now)
-        iMutierer = CInt(Mitarbeiternr)
+        daMutiert_am = Now
+        iMutierer = Mitarbeiternr
         conn.OpenConnection()
         Try
             Me.Update()
@@ -172,10 +172,10 @@ Public Class Funktionstelle
         Me.sBezeichnung = ""
         ' Function positions start at sequence 1, and unlike permissions no parent id is set.
         Me.iSequenz = 1
-        Me.bAktiv = CBool(1)
-        Me.daErstellt_am = CDate(Now)
-        Me.daMutiert_am = CDate(Now)
-        Me.iMutierer = CInt(Mitarbeiternr)
+        Me.bAktiv = True
+        Me.daErstellt_am = Now
+        Me.daMutiert_am = Now
+        Me.iMutierer = Mitarbeiternr
         cpMainConnectionProvider = conn
         conn.OpenConnection()
         Try

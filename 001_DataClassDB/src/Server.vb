@@ -38,7 +38,7 @@ Public Sub Dispose()
         If tbl.Rows.Count = 0 Then
             Get_Mutierer = "{" & nr.ToString & "}"
         Else
-            Get_Mutierer = CType(mitarbeiter.sName.ToString & " " & mitarbeiter.sVorname.ToString & ", " & mitarbeiter.sTgnummer.ToString, String)
+            Get_Mutierer = mitarbeiter.sName.ToString & " " & mitarbeiter.sVorname.ToString & ", " & mitarbeiter.sTgnummer.ToString
         End If
         mitarbeiter.Dispose()
         tbl.Dispose()

@@ -35,7 +35,7 @@ Public Class Verwaltung_Durch_Berechtigung : Inherits DB.clsVerwaltung_Durch_Ber
         If tbl.Rows.Count = 0 Then
             Get_Mutierer = "{" & nr.ToString & "}"
         Else
-            Get_Mutierer = CType(mitarbeiter.sName.ToString & " " & mitarbeiter.sVorname.ToString & ", " & mitarbeiter.sTgnummer.ToString, String)
+            Get_Mutierer = mitarbeiter.sName.ToString & " " & mitarbeiter.sVorname.ToString & ", " & mitarbeiter.sTgnummer.ToString
         End If
         mitarbeiter.Dispose()
         tbl.Dispose()

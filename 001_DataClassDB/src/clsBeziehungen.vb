@@ -29,8 +29,8 @@ Public Class clsBeziehungen
 
         Try
 
-            cmdToExecute.Parameters.Add(New SqlClient.SqlParameter("@KeyValue", SqlDbType.Int, 4, ParameterDirection.Input, True, CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, keyvalue))
-            cmdToExecute.Parameters.Add(New SqlClient.SqlParameter("@typ", SqlDbType.Int, 4, ParameterDirection.Input, True, CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, typ))
+            cmdToExecute.Parameters.Add(New SqlClient.SqlParameter("@KeyValue", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, keyvalue))
+            cmdToExecute.Parameters.Add(New SqlClient.SqlParameter("@typ", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, typ))
             ' A connection created here is opened and closed here. A shared one is left open, but
             ' the command must join its pending transaction, since ADO.NET rejects a command
             ' without it on such a connection.

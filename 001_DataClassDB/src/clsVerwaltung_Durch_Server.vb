@@ -75,7 +75,7 @@ Public Class clsVerwaltung_Durch_Server
             ' A Null error code also counts as failure. SqlInt32.Equals returns False when only
             ' one side is Null, so only an explicit 0 returns True. The exception thrown here is
             ' caught below and wrapped again.
-            If (CBool(Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)))) Then
+            If (Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk))) Then
                 Throw New Exception("Stored Procedure 'pr_Verwaltung_Durch_Server_Insert' reported the ErrorCode: " & m_iErrorCode.ToString())
             Else
                 Return True
@@ -139,7 +139,7 @@ Public Class clsVerwaltung_Durch_Server
             m_iRowsAffected = cmdToExecute.ExecuteNonQuery()
             m_iErrorCode = New SqlInt32(CType(cmdToExecute.Parameters("@iErrorCode").Value, SqlInt32))
 
-            If (CBool(Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)))) Then
+            If (Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk))) Then
                 Throw New Exception("Stored Procedure 'pr_Verwaltung_Durch_Server_Update' reported the ErrorCode: " & m_iErrorCode.ToString())
             Else
                 Return True
@@ -187,7 +187,7 @@ Public Class clsVerwaltung_Durch_Server
             ' and values afterwards.
             m_iErrorCode = New SqlInt32(CType(cmdToExecute.Parameters("@iErrorCode").Value, SqlInt32))
 
-            If (CBool(Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)))) Then
+            If (Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk))) Then
                 Throw New Exception("Stored Procedure 'pr_Verwaltung_Durch_Server_Delete' reported the ErrorCode: " & m_iErrorCode.ToString())
             Else
                 Return True
@@ -241,7 +241,7 @@ Public Class clsVerwaltung_Durch_Server
             ' it. So the error code has to be read after Fill, never before.
             m_iErrorCode = New SqlInt32(CType(cmdToExecute.Parameters("@iErrorCode").Value, SqlInt32))
 
-            If (CBool(Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)))) Then
+            If (Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk))) Then
                 Throw New Exception("Stored Procedure 'pr_Verwaltung_Durch_Server_SelectOne' reported the ErrorCode: " & m_iErrorCode.ToString())
             End If
 
@@ -358,7 +358,7 @@ Public Class clsVerwaltung_Durch_Server
             adpCommandAdapter.Fill(toReturn)
             m_iErrorCode = New SqlInt32(CType(cmdToExecute.Parameters("@iErrorCode").Value, SqlInt32))
 
-            If (CBool(Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)))) Then
+            If (Not m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk))) Then
                 Throw New Exception("Stored Procedure 'pr_Verwaltung_Durch_Server_SelectAll' reported the ErrorCode: " & m_iErrorCode.ToString())
             End If
 

@@ -56,22 +56,22 @@ Public Class clsVerwaltung_Mit_FunktionStelle : Inherits clsDBInteractionBase
             ' isNullable, precision 10, scale 0, the empty source column and
             ' DataRowVersion.Proposed only matter to adapter-driven updates. The value sent is
             ' the SqlInt32 field, and a Null field is sent as NULL.
-            myCommand.Parameters.Add(New SqlParameter("@iVerwaltung_MitNr", SqlDbType.Int, 4, ParameterDirection.Input, CBool(1), CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iVerwaltung_MitNr))
-            myCommand.Parameters.Add(New SqlParameter("@iFunktionStelleNr", SqlDbType.Int, 4, ParameterDirection.Input, CBool(1), CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iFunktionStelleNr))
+            myCommand.Parameters.Add(New SqlParameter("@iVerwaltung_MitNr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iVerwaltung_MitNr))
+            myCommand.Parameters.Add(New SqlParameter("@iFunktionStelleNr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iFunktionStelleNr))
             ' With Size 255, SqlClient cuts a longer string to 255 characters instead of
             ' rejecting it. VarChar is non-Unicode, so characters outside the server code page
             ' may be changed.
-            myCommand.Parameters.Add(New SqlParameter("@sBeschreibung", SqlDbType.VarChar, 255, ParameterDirection.Input, CBool(1), CType(0, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_sBeschreibung))
-            myCommand.Parameters.Add(New SqlParameter("@iSequenz", SqlDbType.Int, 4, ParameterDirection.Input, CBool(1), CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iSequenz))
-            myCommand.Parameters.Add(New SqlParameter("@bAktiv", SqlDbType.Bit, 1, ParameterDirection.Input, CBool(1), CType(0, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_bAktiv))
-            myCommand.Parameters.Add(New SqlParameter("@daErstellt_am", SqlDbType.DateTime, 8, ParameterDirection.Input, CBool(1), CType(0, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_daErstellt_am))
-            myCommand.Parameters.Add(New SqlParameter("@daMutiert_am", SqlDbType.DateTime, 8, ParameterDirection.Input, CBool(1), CType(0, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_daMutiert_am))
-            myCommand.Parameters.Add(New SqlParameter("@iMutierer", SqlDbType.Int, 4, ParameterDirection.Input, CBool(1), CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iMutierer))
-            myCommand.Parameters.Add(New SqlParameter("@iBeziehungstypnr", SqlDbType.Int, 4, ParameterDirection.Input, CBool(1), CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iBeziehungstypnr))
+            myCommand.Parameters.Add(New SqlParameter("@sBeschreibung", SqlDbType.VarChar, 255, ParameterDirection.Input, True, 0, 0, "", DataRowVersion.Proposed, m_sBeschreibung))
+            myCommand.Parameters.Add(New SqlParameter("@iSequenz", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iSequenz))
+            myCommand.Parameters.Add(New SqlParameter("@bAktiv", SqlDbType.Bit, 1, ParameterDirection.Input, True, 0, 0, "", DataRowVersion.Proposed, m_bAktiv))
+            myCommand.Parameters.Add(New SqlParameter("@daErstellt_am", SqlDbType.DateTime, 8, ParameterDirection.Input, True, 0, 0, "", DataRowVersion.Proposed, m_daErstellt_am))
+            myCommand.Parameters.Add(New SqlParameter("@daMutiert_am", SqlDbType.DateTime, 8, ParameterDirection.Input, True, 0, 0, "", DataRowVersion.Proposed, m_daMutiert_am))
+            myCommand.Parameters.Add(New SqlParameter("@iMutierer", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iMutierer))
+            myCommand.Parameters.Add(New SqlParameter("@iBeziehungstypnr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iBeziehungstypnr))
             ' The procedure fills this output with the new key. The value passed in is only a
             ' placeholder for the type.
-            myCommand.Parameters.Add(New SqlParameter("@iVerwaltung_Mit_FunktionStelleNr", SqlDbType.Int, 4, ParameterDirection.Output, CBool(1), CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iVerwaltung_Mit_FunktionStelleNr))
-            myCommand.Parameters.Add(New SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, CBool(1), CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iErrorCode))
+            myCommand.Parameters.Add(New SqlParameter("@iVerwaltung_Mit_FunktionStelleNr", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, m_iVerwaltung_Mit_FunktionStelleNr))
+            myCommand.Parameters.Add(New SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, m_iErrorCode))
 
             'Execute the command
             'ExecuteNonQuery is used for deletes updates and inserts.
@@ -147,17 +147,17 @@ Public Class clsVerwaltung_Mit_FunktionStelle : Inherits clsDBInteractionBase
             ' The key must be set before Update, Delete or SelectOne is called. The field
             ' starts as Null, the property setter refuses Null, and isNullable False on the
             ' parameter is not checked on the client.
-            myCommand.Parameters.Add(New SqlParameter("@iVerwaltung_Mit_FunktionStelleNr", SqlDbType.Int, 4, ParameterDirection.Input, CBool(0), CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iVerwaltung_Mit_FunktionStelleNr))
-            myCommand.Parameters.Add(New SqlParameter("@iVerwaltung_MitNr", SqlDbType.Int, 4, ParameterDirection.Input, CBool(1), CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iVerwaltung_MitNr))
-            myCommand.Parameters.Add(New SqlParameter("@iFunktionStelleNr", SqlDbType.Int, 4, ParameterDirection.Input, CBool(1), CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iFunktionStelleNr))
-            myCommand.Parameters.Add(New SqlParameter("@sBeschreibung", SqlDbType.VarChar, 255, ParameterDirection.Input, CBool(1), CType(0, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_sBeschreibung))
-            myCommand.Parameters.Add(New SqlParameter("@iSequenz", SqlDbType.Int, 4, ParameterDirection.Input, CBool(1), CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iSequenz))
-            myCommand.Parameters.Add(New SqlParameter("@bAktiv", SqlDbType.Bit, 1, ParameterDirection.Input, CBool(1), CType(0, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_bAktiv))
-            myCommand.Parameters.Add(New SqlParameter("@daErstellt_am", SqlDbType.DateTime, 8, ParameterDirection.Input, CBool(1), CType(0, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_daErstellt_am))
-            myCommand.Parameters.Add(New SqlParameter("@daMutiert_am", SqlDbType.DateTime, 8, ParameterDirection.Input, CBool(1), CType(0, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_daMutiert_am))
-            myCommand.Parameters.Add(New SqlParameter("@iMutierer", SqlDbType.Int, 4, ParameterDirection.Input, CBool(1), CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iMutierer))
-            myCommand.Parameters.Add(New SqlParameter("@iBeziehungstypnr", SqlDbType.Int, 4, ParameterDirection.Input, CBool(1), CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iBeziehungstypnr))
-            myCommand.Parameters.Add(New SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, CBool(1), CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iErrorCode))
+            myCommand.Parameters.Add(New SqlParameter("@iVerwaltung_Mit_FunktionStelleNr", SqlDbType.Int, 4, ParameterDirection.Input, False, 10, 0, "", DataRowVersion.Proposed, m_iVerwaltung_Mit_FunktionStelleNr))
+            myCommand.Parameters.Add(New SqlParameter("@iVerwaltung_MitNr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iVerwaltung_MitNr))
+            myCommand.Parameters.Add(New SqlParameter("@iFunktionStelleNr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iFunktionStelleNr))
+            myCommand.Parameters.Add(New SqlParameter("@sBeschreibung", SqlDbType.VarChar, 255, ParameterDirection.Input, True, 0, 0, "", DataRowVersion.Proposed, m_sBeschreibung))
+            myCommand.Parameters.Add(New SqlParameter("@iSequenz", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iSequenz))
+            myCommand.Parameters.Add(New SqlParameter("@bAktiv", SqlDbType.Bit, 1, ParameterDirection.Input, True, 0, 0, "", DataRowVersion.Proposed, m_bAktiv))
+            myCommand.Parameters.Add(New SqlParameter("@daErstellt_am", SqlDbType.DateTime, 8, ParameterDirection.Input, True, 0, 0, "", DataRowVersion.Proposed, m_daErstellt_am))
+            myCommand.Parameters.Add(New SqlParameter("@daMutiert_am", SqlDbType.DateTime, 8, ParameterDirection.Input, True, 0, 0, "", DataRowVersion.Proposed, m_daMutiert_am))
+            myCommand.Parameters.Add(New SqlParameter("@iMutierer", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iMutierer))
+            myCommand.Parameters.Add(New SqlParameter("@iBeziehungstypnr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, m_iBeziehungstypnr))
+            myCommand.Parameters.Add(New SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, m_iErrorCode))
 
             'Execute the command
             'ExecuteNonQuery is used for deletes updates and inserts.
@@ -213,8 +213,8 @@ Public Class clsVerwaltung_Mit_FunktionStelle : Inherits clsDBInteractionBase
         myCommand.Connection = m_scoMainConnection
 
         Try
-            myCommand.Parameters.Add(New SqlParameter("@iVerwaltung_Mit_FunktionStelleNr", SqlDbType.Int, 4, ParameterDirection.Input, CBool(0), CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iVerwaltung_Mit_FunktionStelleNr))
-            myCommand.Parameters.Add(New SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, CBool(1), CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iErrorCode))
+            myCommand.Parameters.Add(New SqlParameter("@iVerwaltung_Mit_FunktionStelleNr", SqlDbType.Int, 4, ParameterDirection.Input, False, 10, 0, "", DataRowVersion.Proposed, m_iVerwaltung_Mit_FunktionStelleNr))
+            myCommand.Parameters.Add(New SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, m_iErrorCode))
 
             'Execute the command
             'ExecuteNonQuery is used for deletes updates and inserts.
@@ -277,8 +277,8 @@ Public Class clsVerwaltung_Mit_FunktionStelle : Inherits clsDBInteractionBase
         myCommand.Connection = m_scoMainConnection
 
         Try
-            myCommand.Parameters.Add(New SqlParameter("@iVerwaltung_Mit_FunktionStelleNr", SqlDbType.Int, 4, ParameterDirection.Input, CBool(0), CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iVerwaltung_Mit_FunktionStelleNr))
-            myCommand.Parameters.Add(New SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, CBool(1), CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iErrorCode))
+            myCommand.Parameters.Add(New SqlParameter("@iVerwaltung_Mit_FunktionStelleNr", SqlDbType.Int, 4, ParameterDirection.Input, False, 10, 0, "", DataRowVersion.Proposed, m_iVerwaltung_Mit_FunktionStelleNr))
+            myCommand.Parameters.Add(New SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, m_iErrorCode))
 
             'Fill the dataset
             'If MainConnection is local "own", open this Connection. Shared ConnectionProviders
@@ -397,7 +397,7 @@ Public Class clsVerwaltung_Mit_FunktionStelle : Inherits clsDBInteractionBase
         myCommand.Connection = m_scoMainConnection
 
         Try
-            myCommand.Parameters.Add(New SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, CBool(1), CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iErrorCode))
+            myCommand.Parameters.Add(New SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, m_iErrorCode))
 
             'Fill the dataset
             'If MainConnection is local "own", open this Connection. Shared ConnectionProviders

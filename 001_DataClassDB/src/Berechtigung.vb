@@ -41,7 +41,6 @@ Public Class Berechtigung
 
         'Bestimmen, ob der letzte Mutierer noch da ist:
         mitarbeiter = New DB.clsMitarbeiter
-        resultat = New DataTable
         mitarbeiter.cpMainConnectionProvider = conn
         mitarbeiter.iMitarbeiternr = nr
         resultat = mitarbeiter.SelectOne()

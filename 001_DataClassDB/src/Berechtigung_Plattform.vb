@@ -28,7 +28,7 @@ Public Class Berechtigung_Plattform : Inherits _DataClass.DB.clsBerechtigung_Pla
    End Sub
    Public Function Get_Mutierer(ByVal nr As Integer) As String
       Dim mitarbeiter As New _DataClass.DB.clsMitarbeiter
-      Dim dat As New DataTable
+      Dim dat As DataTable
 
       mitarbeiter.cpMainConnectionProvider = conn
 

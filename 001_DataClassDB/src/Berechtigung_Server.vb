@@ -39,7 +39,7 @@ Public Class Berechtigung_Server
     ''' </summary>
     Public Function Get_Mutierer(ByVal nr As Integer) As String
         Dim mitarbeiter As New _DataClass.DB.clsMitarbeiter
-        Dim dapersonal As New DataTable
+        Dim dapersonal As DataTable
 
         mitarbeiter.cpMainConnectionProvider = conn
 

@@ -39,7 +39,7 @@ Public Class FunktionStelle_Berechtigung
     ''' </summary>
     Public Function Get_Mutierer(ByVal nr As Integer) As String
         Dim mitarbeiter As New _DataClass.DB.clsMitarbeiter
-        Dim dapersonal As New DataTable
+        Dim dapersonal As DataTable
 
         mitarbeiter.cpMainConnectionProvider = conn
 
@@ -264,7 +264,7 @@ Public Class FunktionStelle_Plattform
     ''' </summary>
     Public Function Get_Mutierer(ByVal nr As Integer) As String
         Dim mitarbeiter As New _DataClass.DB.clsMitarbeiter
-        Dim dapersonal As New DataTable
+        Dim dapersonal As DataTable
 
         mitarbeiter.cpMainConnectionProvider = conn
 
@@ -479,7 +479,7 @@ Public Class FunktionStelle_Server
     ''' </summary>
     Public Function Get_Mutierer(ByVal nr As Integer) As String
         Dim mitarbeiter As New _DataClass.DB.clsMitarbeiter
-        Dim dapersonal As New DataTable
+        Dim dapersonal As DataTable
 
         mitarbeiter.cpMainConnectionProvider = conn
 

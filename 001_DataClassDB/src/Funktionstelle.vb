@@ -40,7 +40,6 @@ Public Class Funktionstelle
 
         'Bestimmen, ob der letzte Mutierer noch da ist:
         mitarbeiter = New DB.clsMitarbeiter
-        resultat = New DataTable
         mitarbeiter.cpMainConnectionProvider = conn
         mitarbeiter.iMitarbeiternr = nr
         resultat = mitarbeiter.SelectOne()
@@ -245,7 +244,6 @@ Public Class Funktionstelle
         Dim mytab As DataTable
         mydata = New DB.clsFunktionstelle
         mydata.cpMainConnectionProvider = conn
-        mytab = New DataTable
         mytab = mydata.SelectAll()
         Dim resultatliste As New DataTable
         ' Columns added without a type hold strings, so Nr comes out as text, for example "12".

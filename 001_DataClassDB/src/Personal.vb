@@ -42,7 +42,7 @@ Public Class Personal
     Public Function Get_Mutierer(ByVal nr As Integer) As String
 
         Dim mitarbeiter As New _DataClass.DB.clsMitarbeiter
-        Dim tb As New DataTable
+        Dim tb As DataTable
         mitarbeiter.cpMainConnectionProvider = conn
         mitarbeiter.iMitarbeiternr = New SqlTypes.SqlInt32(nr)
         tb = mitarbeiter.SelectOne
@@ -281,7 +281,7 @@ Public Class Personal
     Public Function Get_aktives_Personal() As DataTable
         Dim personaltabelle As New DB.clsPersonal
         personaltabelle.cpMainConnectionProvider = conn
-        Dim allePersonen As DataTable = New DataTable
+        Dim allePersonen As DataTable
         allePersonen = personaltabelle.SelectAll
         Dim aktivePersonen As DataTable = New DataTable
         aktivePersonen.Columns.Add("Nr")

@@ -40,7 +40,7 @@ Public Class Personal_Berechtigung
     Public Function Get_Mutierer(ByVal nr As Integer) As String
 
         Dim mitarbeiter As New _DataClass.DB.clsMitarbeiter
-        Dim tb As New DataTable
+        Dim tb As DataTable
         mitarbeiter.cpMainConnectionProvider = conn
         mitarbeiter.iMitarbeiternr = New SqlTypes.SqlInt32(nr)
         tb = mitarbeiter.SelectOne

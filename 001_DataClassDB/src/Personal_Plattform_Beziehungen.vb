@@ -32,7 +32,7 @@ Public Class Personal_Plattform
     End Sub
     Public Function Get_Mutierer(ByVal nr As Integer) As String
         Dim lclMitarbeiter As New DB.clsMitarbeiter
-        Dim tbl As New DataTable
+        Dim tbl As DataTable
         Dim name As String
 
         lclMitarbeiter.cpMainConnectionProvider = conn
@@ -242,7 +242,7 @@ Public Class Personal_Server
     End Sub
     Public Function Get_Mutierer(ByVal nr As Integer) As String
         Dim lclMitarbeiter As New DB.clsMitarbeiter
-        Dim tbl As New DataTable
+        Dim tbl As DataTable
         Dim name As String
 
         lclMitarbeiter.cpMainConnectionProvider = conn
@@ -427,7 +427,7 @@ Public Class Plattform_Berechtigung
     End Sub
     Public Function Get_Mutierer(ByVal nr As Integer) As String
         Dim lclMitarbeiter As New DB.clsMitarbeiter
-        Dim tbl As New DataTable
+        Dim tbl As DataTable
         Dim name As String
 
         lclMitarbeiter.cpMainConnectionProvider = conn
@@ -612,7 +612,7 @@ Public Class Plattform_Server
     End Sub
     Public Function Get_Mutierer(ByVal nr As Integer) As String
         Dim lclMitarbeiter As New DB.clsMitarbeiter
-        Dim tbl As New DataTable
+        Dim tbl As DataTable
         Dim name As String
 
         lclMitarbeiter.cpMainConnectionProvider = conn

@@ -20,7 +20,7 @@ Public Class Plattform
     ''' </summary>
     Public Function Get_Mutierer(ByVal nr As Integer) As String
         Dim mitarbeiter As New _DataClass.DB.clsMitarbeiter()
-        Dim table As New DataTable
+        Dim table As DataTable
         mitarbeiter.cpMainConnectionProvider = conn
         mitarbeiter.iMitarbeiternr = nr
         table = mitarbeiter.SelectOne

@@ -31,7 +31,7 @@ Public Sub Dispose()
     ''' </summary>
     Public Function Get_Mutierer(nr As Integer) As String
         Dim mitarbeiter As New DB.clsMitarbeiter
-        Dim tbl As New DataTable
+        Dim tbl As DataTable
         mitarbeiter.cpMainConnectionProvider = Globals.conn
         mitarbeiter.iMitarbeiternr = nr
         tbl = mitarbeiter.SelectOne

@@ -19,7 +19,7 @@ Public Class VerwaltungDurch
     ''' </summary>
     Public Function Get_Mutierer(ByVal nr As Integer) As String
         Dim mitarbeiter As New _DataClass.DB.clsMitarbeiter()
-        Dim table As New DataTable
+        Dim table As DataTable
         mitarbeiter.cpMainConnectionProvider = conn
         mitarbeiter.iMitarbeiternr = nr
         table = mitarbeiter.SelectOne

@@ -30,7 +30,7 @@ Public Class VerwaltungMit
 #Region "Hilfsfunktionen für das Formular"
     Public Function Get_Mutierer(nr As Integer) As String
         Dim mitarbeiter As New DB.clsMitarbeiter
-        Dim table As New DataTable
+        Dim table As DataTable
         mitarbeiter.cpMainConnectionProvider = conn
         mitarbeiter.iMitarbeiternr = nr
         table = mitarbeiter.SelectOne()

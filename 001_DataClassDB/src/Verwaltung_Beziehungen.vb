@@ -40,20 +40,20 @@ Public Class Verwaltung_Durch_Plattform
     ''' </summary>
     Public Function Get_Mutierer(ByVal nr As Integer) As String
         Dim Mitarbeiter As New clsMitarbeiter
-        Dim daten As New DataTable
+        Dim tbl As DataTable
         ' The lookup runs through Globals.conn, not the connection provider of this record.
         Mitarbeiter.cpMainConnectionProvider = Globals.conn
         Mitarbeiter.iMitarbeiternr = nr
-        daten = Mitarbeiter.SelectOne
+        tbl = Mitarbeiter.SelectOne
         Dim str_return As String
-        If daten.Rows.Count = 0 Then
+        If tbl.Rows.Count = 0 Then
             str_return = "{" & nr.ToString & "}"
         Else
             str_return = Mitarbeiter.sName.ToString & " " & Mitarbeiter.sVorname.ToString & ", " & Mitarbeiter.sTgnummer.ToString
 
         End If
         Mitarbeiter.Dispose()
-        daten.Dispose()
+        tbl.Dispose()
         Return str_return
     End Function
 
@@ -262,19 +262,19 @@ Public Class Verwaltung_Durch_Server
     ''' </summary>
     Public Function Get_Mutierer(ByVal nr As Integer) As String
         Dim Mitarbeiter As New clsMitarbeiter
-        Dim daten As New DataTable
+        Dim tbl As DataTable
         Mitarbeiter.cpMainConnectionProvider = Globals.conn
         Mitarbeiter.iMitarbeiternr = nr
-        daten = Mitarbeiter.SelectOne
+        tbl = Mitarbeiter.SelectOne
         Dim str_return As String
-        If daten.Rows.Count = 0 Then
+        If tbl.Rows.Count = 0 Then
             str_return = "{" & nr.ToString & "}"
         Else
             str_return = Mitarbeiter.sName.ToString & " " & Mitarbeiter.sVorname.ToString & ", " & Mitarbeiter.sTgnummer.ToString
 
         End If
         Mitarbeiter.Dispose()
-        daten.Dispose()
+        tbl.Dispose()
         Return str_return
     End Function
 
@@ -447,19 +447,19 @@ Public Class Verwaltung_Mit_Berechtigung
     ''' </summary>
     Public Function Get_Mutierer(ByVal nr As Integer) As String
         Dim Mitarbeiter As New clsMitarbeiter
-        Dim daten As New DataTable
+        Dim tbl As DataTable
         Mitarbeiter.cpMainConnectionProvider = Globals.conn
         Mitarbeiter.iMitarbeiternr = nr
-        daten = Mitarbeiter.SelectOne
+        tbl = Mitarbeiter.SelectOne
         Dim str_return As String
-        If daten.Rows.Count = 0 Then
+        If tbl.Rows.Count = 0 Then
             str_return = "{" & nr.ToString & "}"
         Else
             str_return = Mitarbeiter.sName.ToString & " " & Mitarbeiter.sVorname.ToString & ", " & Mitarbeiter.sTgnummer.ToString
 
         End If
         Mitarbeiter.Dispose()
-        daten.Dispose()
+        tbl.Dispose()
         Return str_return
     End Function
 
@@ -632,19 +632,19 @@ Public Class Verwaltung_Mit_FunktionStelle
     ''' </summary>
     Public Function Get_Mutierer(ByVal nr As Integer) As String
         Dim Mitarbeiter As New clsMitarbeiter
-        Dim daten As New DataTable
+        Dim tbl As DataTable
         Mitarbeiter.cpMainConnectionProvider = Globals.conn
         Mitarbeiter.iMitarbeiternr = nr
-        daten = Mitarbeiter.SelectOne
+        tbl = Mitarbeiter.SelectOne
         Dim str_return As String
-        If daten.Rows.Count = 0 Then
+        If tbl.Rows.Count = 0 Then
             str_return = "{" & nr.ToString & "}"
         Else
             str_return = Mitarbeiter.sName.ToString & " " & Mitarbeiter.sVorname.ToString & ", " & Mitarbeiter.sTgnummer.ToString
 
         End If
         Mitarbeiter.Dispose()
-        daten.Dispose()
+        tbl.Dispose()
         Return str_return
     End Function
 

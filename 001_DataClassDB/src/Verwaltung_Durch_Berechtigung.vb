@@ -28,7 +28,7 @@ Public Class Verwaltung_Durch_Berechtigung : Inherits DB.clsVerwaltung_Durch_Ber
 
     Public Function Get_Mutierer(nr As Integer) As String
         Dim mitarbeiter As New DB.clsMitarbeiter
-        Dim tbl As New DataTable
+        Dim tbl As DataTable
         mitarbeiter.cpMainConnectionProvider = Globals.conn
         mitarbeiter.iMitarbeiternr = nr
         tbl = mitarbeiter.SelectOne

@@ -40,7 +40,7 @@ Public Class Verwaltung_Mit_Server
     ''' </summary>
     Public Function Get_Mutierer(nr As Integer) As String
         Dim mitarbeiter As New DB.clsMitarbeiter
-        Dim tbl As New DataTable
+        Dim tbl As DataTable
         mitarbeiter.cpMainConnectionProvider = conn
         mitarbeiter.iMitarbeiternr = New SqlTypes.SqlInt32(nr)
         tbl = mitarbeiter.SelectOne

@@ -215,7 +215,7 @@ Public Class DataClass
         Dim s As New db.clsObjekt
         s.cpMainConnectionProvider = conn
 
-        Dim Objekte As New System.Data.DataTable
+        Dim Objekte As System.Data.DataTable
 
         Objekte = s.SelectAll
 
@@ -238,7 +238,7 @@ Public Class DataClass
         Dim s As New db.clsObjekt
         s.cpMainConnectionProvider = conn
 
-        Dim Objekte As New System.Data.DataTable
+        Dim Objekte As System.Data.DataTable
 
         Objekte = s.SelectAll
 
@@ -259,7 +259,7 @@ Public Class DataClass
 
     Public Function Get_Data_for_ExcelExport(Type As String, Keyvalue As Integer) As System.Data.DataTable
 
-        Dim Beziehungen As New System.Data.DataTable
+        Dim Beziehungen As System.Data.DataTable
         Dim Result As New System.Data.DataTable
 
         ' Column order in the export: master columns, then columns for the type, then relation
@@ -299,7 +299,7 @@ Public Class DataClass
         Result.Columns.Add("Typ", System.Type.GetType("System.String"))
         Result.Columns.Add("Zusatz", System.Type.GetType("System.String"))
 
-        Dim DBclass As New Object
+        Dim DBclass As Object
 
         ' Type must equal a class name under _DataClass.DB exactly. Type.GetType without an
         ' assembly name only searches this assembly and mscorlib. DBclass is Object, so get_data,

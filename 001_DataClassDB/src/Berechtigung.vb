@@ -226,7 +226,6 @@ Public Class Berechtigung
     ''' </summary>
     Public Function Get_Verwaltung_mit() As Integer
         Dim MyCommand As New SqlClient.SqlCommand
-        Dim resultat As Integer
         Dim myconnection As New SqlClient.SqlConnection
         Dim myadapter As New SqlClient.SqlDataAdapter("", myconnection)
         Dim MyDataset As New DataSet
@@ -257,8 +256,7 @@ Public Class Berechtigung
             myadapter.Fill(MyDataset)
             If MyDataset.Tables(0).Rows.Count > 0 Then
                 ' A DBNull value makes CInt throw, which ends in the Catch and a return of 0.
-                resultat = CInt(MyDataset.Tables(0).Rows(0).Item(0))
-                Return resultat
+                Return CInt(MyDataset.Tables(0).Rows(0).Item(0))
             Else
                 Return -99
             End If
@@ -279,7 +277,6 @@ Public Class Berechtigung
     ''' </summary>
     Public Function Get_Verwaltung_Durch() As Integer
         Dim MyCommand As New SqlClient.SqlCommand
-        Dim resultat As Integer
         Dim myconnection As New SqlClient.SqlConnection
         Dim myadapter As New SqlClient.SqlDataAdapter("", myconnection)
         Dim MyDataset As New DataSet
@@ -305,8 +302,7 @@ Public Class Berechtigung
             myadapter.SelectCommand = MyCommand
             myadapter.Fill(MyDataset)
             If MyDataset.Tables(0).Rows.Count > 0 Then
-                resultat = CInt(MyDataset.Tables(0).Rows(0).Item(0))
-                Return resultat
+                Return CInt(MyDataset.Tables(0).Rows(0).Item(0))
             Else
                 Return -99
             End If
@@ -414,7 +410,6 @@ Public Class Berechtigung
     ''' </summary>
     Public Function Get_Dateneigentuemer() As Integer
         Dim MyCommand As New SqlClient.SqlCommand
-        Dim resultat As Integer
         Dim myconnection As New SqlClient.SqlConnection
         Dim myadapter As New SqlClient.SqlDataAdapter("", myconnection)
         Dim MyDataset As New DataSet
@@ -440,8 +435,7 @@ Public Class Berechtigung
             myadapter.SelectCommand = MyCommand
             myadapter.Fill(MyDataset)
             If MyDataset.Tables(0).Rows.Count > 0 Then
-                resultat = CInt(MyDataset.Tables(0).Rows(0).Item(0))
-                Return resultat
+                Return CInt(MyDataset.Tables(0).Rows(0).Item(0))
             Else
                 Return -99
             End If
@@ -504,7 +498,6 @@ Public Class Berechtigung
     ''' </summary>
     Public Function Get_ParentValues(parentid As Integer) As DataTable
         Dim MyCommand As New SqlClient.SqlCommand
-        Dim resultat As DataTable
         Dim myconnection As New SqlClient.SqlConnection
         Dim myadapter As New SqlClient.SqlDataAdapter("", myconnection)
         Dim MyDataset As New DataSet
@@ -521,8 +514,7 @@ Public Class Berechtigung
             myconnection.Open()
             myadapter.SelectCommand = MyCommand
             myadapter.Fill(MyDataset)
-            resultat = MyDataset.Tables(0)
-            Return resultat
+            Return MyDataset.Tables(0)
         Catch ex As Exception
             MsgBox(ex.Message)
         Finally

@@ -22,12 +22,6 @@ Public Class Berechtigung
     Public Sub Dispose()
         MyBase.Dispose()
 
-        Try
-
-        Catch ex As Exception
-
-        End Try
-
     End Sub
 
     ''' <summary>
@@ -67,11 +61,6 @@ Public Class Berechtigung
             daten = SelectOne()
         Finally
             conn.CloseConnection(True)
-        End Try
-
-        Try
-        Catch ex As Exception
-
         End Try
 
         ' This runs after the connection is closed again. iMutierer.Value throws if the loaded
@@ -212,7 +201,6 @@ Public Class Berechtigung
         End Try
         Neuer_Datensatz = True
         Add_New = CInt(nr)
-        Exit Function
     End Function
 
     Public Function Get_Keyvalue() As Integer

@@ -21,10 +21,6 @@ Public Class Berechtigung_Plattform : Inherits _DataClass.DB.clsBerechtigung_Pla
 
    Public Sub Dispose()
       MyBase.Dispose()
-      Try
-      Catch ex As Exception
-
-      End Try
    End Sub
    Public Function Get_Mutierer(ByVal nr As Integer) As String
       Dim mitarbeiter As New _DataClass.DB.clsMitarbeiter
@@ -53,9 +49,6 @@ Public Class Berechtigung_Plattform : Inherits _DataClass.DB.clsBerechtigung_Pla
          daten = SelectOne()
       Finally
          conn.CloseConnection(True)
-      End Try
-      Try
-      Catch ex As Exception
       End Try
       ' iMutierer must not be Null here, because SqlInt32.Value throws SqlNullValueException on
       ' Null.

@@ -26,11 +26,6 @@ Public Class Berechtigung_Server
     Public Overloads Sub Dispose()
         MyBase.Dispose()
 
-        Try
-
-        Catch
-
-        End Try
     End Sub
 
     ''' <summary>
@@ -70,12 +65,6 @@ Public Class Berechtigung_Server
             daten = SelectOne()
         Finally
             conn.CloseConnection(True)
-        End Try
-
-        Try
-
-        Catch ex As Exception
-
         End Try
 
         MutiererText = Get_Mutierer(iMutierer.Value)

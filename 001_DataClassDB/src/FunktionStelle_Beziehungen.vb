@@ -26,11 +26,6 @@ Public Class FunktionStelle_Berechtigung
     Public Overloads Sub Dispose()
         MyBase.Dispose()
 
-        Try
-
-        Catch
-
-        End Try
     End Sub
 
     ''' <summary>
@@ -70,12 +65,6 @@ Public Class FunktionStelle_Berechtigung
             daten = SelectOne()
         Finally
             conn.CloseConnection(True)
-        End Try
-
-        Try
-
-        Catch ex As Exception
-
         End Try
 
         MutiererText = Get_Mutierer(iMutierer.Value)
@@ -252,11 +241,6 @@ Public Class FunktionStelle_Plattform
     Public Overloads Sub Dispose()
         MyBase.Dispose()
 
-        Try
-
-        Catch
-
-        End Try
     End Sub
 
     ''' <summary>
@@ -295,12 +279,6 @@ Public Class FunktionStelle_Plattform
             daten = SelectOne()
         Finally
             conn.CloseConnection(True)
-        End Try
-
-        Try
-
-        Catch ex As Exception
-
         End Try
 
         MutiererText = Get_Mutierer(iMutierer.Value)
@@ -467,11 +445,6 @@ Public Class FunktionStelle_Server
     Public Overloads Sub Dispose()
         MyBase.Dispose()
 
-        Try
-
-        Catch
-
-        End Try
     End Sub
 
     ''' <summary>
@@ -509,12 +482,6 @@ Public Class FunktionStelle_Server
             daten = SelectOne()
         Finally
             conn.CloseConnection(True)
-        End Try
-
-        Try
-
-        Catch ex As Exception
-
         End Try
 
         MutiererText = Get_Mutierer(iMutierer.Value)

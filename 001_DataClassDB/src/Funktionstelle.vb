@@ -21,12 +21,6 @@ Public Class Funktionstelle
     Public Sub Dispose()
         MyBase.Dispose()
 
-        Try
-
-        Catch ex As Exception
-
-        End Try
-
     End Sub
 
     ''' <summary>
@@ -62,11 +56,6 @@ Public Class Funktionstelle
             daten = SelectOne()
         Finally
             conn.CloseConnection(True)
-        End Try
-
-        Try
-        Catch ex As Exception
-
         End Try
 
         MutiererText = Get_Mutierer(Me.iMutierer.Value)
@@ -184,7 +173,6 @@ Public Class Funktionstelle
         End Try
         Neuer_Datensatz = True
         Add_New = CInt(nr)
-        Exit Function
     End Function
 
     Public Function Get_Keyvalue() As Integer

@@ -30,9 +30,6 @@ Public Class Personal
 
     Public Overloads Sub Dispose()
         MyBase.Dispose()
-        Try
-        Catch ex As System.Exception
-        End Try
     End Sub
 
     ''' <summary>
@@ -71,9 +68,6 @@ Public Class Personal
             conn.CloseConnection(True)
         End Try
 
-        Try
-        Catch ex As Exception
-        End Try
         MutiererText = Get_Mutierer(iMutierer.Value)
     End Function
 

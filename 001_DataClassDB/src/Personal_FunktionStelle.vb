@@ -28,9 +28,6 @@ Public Class Personal_FunktionStelle
 
     Public Overloads Sub Dispose()
         MyBase.Dispose()
-        Try
-        Catch ex As System.Exception
-        End Try
     End Sub
 
     ''' <summary>
@@ -65,9 +62,6 @@ Public Class Personal_FunktionStelle
             conn.CloseConnection(True)
         End Try
 
-        Try
-        Catch ex As Exception
-        End Try
         MutiererText = Get_Mutierer(iMutierer.Value)
     End Function
 

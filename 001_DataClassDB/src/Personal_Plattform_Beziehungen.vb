@@ -25,9 +25,6 @@ Public Class Personal_Plattform
 
     Public Sub Dispose()
         MyBase.Dispose()
-        Try
-        Catch
-        End Try
 
     End Sub
     Public Function Get_Mutierer(ByVal nr As Integer) As String
@@ -60,9 +57,6 @@ Public Class Personal_Plattform
             daten = SelectOne()
         Finally
             conn.CloseConnection(True)
-        End Try
-        Try
-        Catch ex As Exception
         End Try
         ' The change author is resolved only after this object's connection has been closed again.
         ' Get_Mutierer reads through the same conn.
@@ -235,9 +229,6 @@ Public Class Personal_Server
 
     Public Sub Dispose()
         MyBase.Dispose()
-        Try
-        Catch
-        End Try
 
     End Sub
     Public Function Get_Mutierer(ByVal nr As Integer) As String
@@ -267,9 +258,6 @@ Public Class Personal_Server
             daten = SelectOne()
         Finally
             conn.CloseConnection(True)
-        End Try
-        Try
-        Catch ex As Exception
         End Try
         MutiererText = Get_Mutierer(iMutierer.Value)
     End Function
@@ -420,9 +408,6 @@ Public Class Plattform_Berechtigung
 
     Public Sub Dispose()
         MyBase.Dispose()
-        Try
-        Catch
-        End Try
 
     End Sub
     Public Function Get_Mutierer(ByVal nr As Integer) As String
@@ -452,9 +437,6 @@ Public Class Plattform_Berechtigung
             daten = SelectOne()
         Finally
             conn.CloseConnection(True)
-        End Try
-        Try
-        Catch ex As Exception
         End Try
         MutiererText = Get_Mutierer(iMutierer.Value)
     End Function
@@ -605,9 +587,6 @@ Public Class Plattform_Server
 
     Public Sub Dispose()
         MyBase.Dispose()
-        Try
-        Catch
-        End Try
 
     End Sub
     Public Function Get_Mutierer(ByVal nr As Integer) As String
@@ -637,9 +616,6 @@ Public Class Plattform_Server
             daten = SelectOne()
         Finally
             conn.CloseConnection(True)
-        End Try
-        Try
-        Catch ex As Exception
         End Try
         MutiererText = Get_Mutierer(iMutierer.Value)
     End Function

@@ -10,9 +10,6 @@ Public Class Plattform
     Private mMutierer As String
     Public Overloads Sub Dispose()
         MyBase.Dispose()
-        Try
-
-        Catch : End Try
     End Sub
     ''' <summary>
     ''' Builds the display text for an editor number. A known employee gives "Name Vorname,
@@ -52,11 +49,6 @@ Public Class Plattform
             daten = SelectOne()
         Finally
             conn.CloseConnection(True)
-        End Try
-        Try
-
-        Catch ex As Exception
-
         End Try
         ' This runs after the load so the editor text matches the loaded iMutierer.
         MutiererText = Get_Mutierer(Me.iMutierer.Value)

@@ -20,9 +20,6 @@ Public Class Server : Inherits DB.clsServer
 
 Public Sub Dispose()
         MyBase.Dispose()
-        Try
-        Catch
-        End Try
     End Sub
 
     ''' <summary>
@@ -56,9 +53,6 @@ Public Sub Dispose()
             daten = SelectOne()
         Finally
             Globals.conn.CloseConnection(True)
-        End Try
-        Try
-        Catch ex As Exception
         End Try
         ' The stored editor is converted to its display text so the form can show it without
         ' another lookup.

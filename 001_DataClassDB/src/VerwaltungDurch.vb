@@ -10,9 +10,6 @@ Public Class VerwaltungDurch
     Private mMutierer As String
     Public Overloads Sub Dispose()
         MyBase.Dispose()
-        Try
-
-        Catch : End Try
     End Sub
     ''' <summary>
     ''' An unknown editor number comes back in braces, e.g. 7 gives "{7}".
@@ -47,11 +44,6 @@ Public Class VerwaltungDurch
             daten = SelectOne()
         Finally
             conn.CloseConnection(True)
-        End Try
-        Try
-
-        Catch ex As Exception
-
         End Try
         MutiererText = Get_Mutierer(Me.iMutierer.Value)
 

@@ -18,12 +18,6 @@ Public Class VerwaltungMit
     Public Sub Dispose()
         MyBase.Dispose()
 
-        Try
-            ' Hier alle nichtmanaged Ressourcen freigeben
-
-        Catch
-        End Try
-
     End Sub
 #End Region
 
@@ -60,9 +54,6 @@ Public Class VerwaltungMit
             conn.CloseConnection(True)
         End Try
 
-        Try
-        Catch ex As Exception
-        End Try
         ' Runs after the record is loaded, because it reads iMutierer from that record to show who
         ' last changed it.
         MutiererText = Get_Mutierer(iMutierer.Value)

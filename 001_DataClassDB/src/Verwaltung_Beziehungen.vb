@@ -30,9 +30,6 @@ Public Class Verwaltung_Durch_Plattform
 
     Public Sub Dispose()
         MyBase.Dispose()
-        Try
-        Catch
-        End Try
     End Sub
     ''' <summary>
     ''' Builds the display text for an employee number, as "Name Vorname, Tgnummer". If no
@@ -72,11 +69,6 @@ Public Class Verwaltung_Durch_Plattform
             conn.CloseConnection(True)
         End Try
 
-        Try
-
-        Catch ex As Exception
-
-        End Try
         ' The modifier name is resolved only after the connection for this record is closed,
         ' since the lookup uses its own provider.
         MutiererText = Get_Mutierer(iMutierer.Value)
@@ -253,9 +245,6 @@ Public Class Verwaltung_Durch_Server
 
     Public Sub Dispose()
         MyBase.Dispose()
-        Try
-        Catch
-        End Try
     End Sub
     ''' <summary>
     ''' For an unknown employee number the result is the number in braces, for example "{7}".
@@ -289,11 +278,6 @@ Public Class Verwaltung_Durch_Server
             conn.CloseConnection(True)
         End Try
 
-        Try
-
-        Catch ex As Exception
-
-        End Try
         MutiererText = Get_Mutierer(iMutierer.Value)
     End Function
 
@@ -438,9 +422,6 @@ Public Class Verwaltung_Mit_Berechtigung
 
     Public Sub Dispose()
         MyBase.Dispose()
-        Try
-        Catch
-        End Try
     End Sub
     ''' <summary>
     ''' For an unknown employee number the result is the number in braces, for example "{7}".
@@ -474,11 +455,6 @@ Public Class Verwaltung_Mit_Berechtigung
             conn.CloseConnection(True)
         End Try
 
-        Try
-
-        Catch ex As Exception
-
-        End Try
         MutiererText = Get_Mutierer(iMutierer.Value)
     End Function
 
@@ -623,9 +599,6 @@ Public Class Verwaltung_Mit_FunktionStelle
 
     Public Sub Dispose()
         MyBase.Dispose()
-        Try
-        Catch
-        End Try
     End Sub
     ''' <summary>
     ''' For an unknown employee number the result is the number in braces, for example "{7}".
@@ -659,11 +632,6 @@ Public Class Verwaltung_Mit_FunktionStelle
             conn.CloseConnection(True)
         End Try
 
-        Try
-
-        Catch ex As Exception
-
-        End Try
         MutiererText = Get_Mutierer(iMutierer.Value)
     End Function
 

@@ -20,10 +20,6 @@ Public Class Verwaltung_Durch_Berechtigung : Inherits DB.clsVerwaltung_Durch_Ber
 
     Public Sub Dispose()
         MyBase.Dispose()
-        Try
-
-        Catch
-        End Try
     End Sub
 
     Public Function Get_Mutierer(nr As Integer) As String
@@ -48,11 +44,6 @@ Public Class Verwaltung_Durch_Berechtigung : Inherits DB.clsVerwaltung_Durch_Ber
             daten = SelectOne()
         Finally
             Globals.conn.CloseConnection(True)
-        End Try
-        Try
-
-        Catch ex As Exception
-
         End Try
         MutiererText = Get_Mutierer(iMutierer.Value)
     End Function

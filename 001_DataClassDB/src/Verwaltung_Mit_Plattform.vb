@@ -25,12 +25,6 @@ Public Class Verwaltung_Mit_Plattform
 
     Public Sub Dispose()
         MyBase.Dispose()
-        Try
-
-
-        Catch ex As Exception
-
-        End Try
 
     End Sub
 
@@ -66,12 +60,6 @@ Public Class Verwaltung_Mit_Plattform
             daten = Me.SelectOne
         Finally
             conn.CloseConnection(True)
-        End Try
-
-        Try
-
-        Catch ex As Exception
-
         End Try
 
         ' iMutierer must not be null here, as SqlInt32.Value throws on null.
